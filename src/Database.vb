@@ -8,10 +8,10 @@ Partial Public Class Database
 
 #Region "VARIABLE DECLARATIONS"
     ''' <summary>
-    ''' CodeBase is the path of the running assembly, and GetDirectoryName strips the file name, so
+    ''' Location is the path of the running assembly, and GetDirectoryName strips the file name, so
     ''' the database is expected to sit beside the program.
     ''' </summary>
-    Private startuppath As String = System.IO.Path.GetDirectoryName(Reflection.Assembly.GetExecutingAssembly.GetName.CodeBase) 'Path to current running application
+    Private startuppath As String = System.IO.Path.GetDirectoryName(Reflection.Assembly.GetExecutingAssembly.Location) 'Path to current running application
     Dim ConnectionString As String = "Data Source=" & (startuppath & "\SQLMobileDB.sdf")
     Dim exStreet As String = ""
     Private sqlCon As SqlCeConnection
@@ -59,6 +59,9 @@ Partial Public Class Database
                     System.IO.Directory.CreateDirectory("\Flash Disk\Start\HardReset\CLDBArchive")
                 End If
                 BackupPath = "\Flash Disk\Start\HardReset\CLDBArchive" & "\SQLMobileDB" + CurrentDateTime + ".sdf"
+            Else
+                System.IO.Directory.CreateDirectory("\CLDBArchive")
+                BackupPath = "\CLDBArchive" & "\SQLMobileDB" + CurrentDateTime + ".sdf"
             End If
 
             ' File.Copy does not overwrite, so each archive needs a time stamp that differs from

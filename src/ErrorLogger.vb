@@ -7,7 +7,7 @@ Imports System.Reflection
 ''' </summary>
 Public Class ErrorLogger
 
-    Dim startuppath As String = Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly().GetName().CodeBase)
+    Dim startuppath As String = Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly().Location)
     ''' <summary>
     ''' The log file sits in the folder of the running assembly.
     ''' </summary>
@@ -28,7 +28,7 @@ Public Class ErrorLogger
         End If
         bErrorTriggered = True
         ' The box is modal, so the caller's error path waits until the user dismisses it.
-        MessageBox.Show(Error_text & " Error has been logged.", 0)
+        MessageBox.Show(Error_text & " Error has been logged.")
     End Sub
 
     Public Sub SendEmail()

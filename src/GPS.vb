@@ -39,8 +39,8 @@ Public Class GPS
         serialPort.PortName = "COM6:"
         serialPort.BaudRate = 9600
         serialPort.WriteBufferSize = 8
-        serialPort.Parity = Ports.Parity.None
-        serialPort.StopBits = Ports.StopBits.One
+        serialPort.Parity = IO.Ports.Parity.None
+        serialPort.StopBits = IO.Ports.StopBits.One
 
         'Open the serial port
         serialPort.Open()

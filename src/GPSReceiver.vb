@@ -16,7 +16,7 @@ Public Class GPSReceiver
     Private Const GPS_MODE_INTERNAL As Integer = 1
     Private WithEvents serialPort As New SerialPort
     ' Instantiate an instance of the Gps component.
-    Private WithEvents gps As New Gps
+    Private WithEvents gps As New Microsoft.WindowsMobile.Samples.Location.Gps
     Dim strLatitude As String
     Dim strLongitude As String
     Dim strTime As String

@@ -37,6 +37,8 @@ Public Class SingleInstance
     End Sub
 
     Public Sub New(ByVal sEventName As String)
+        ' The kernel event exists only on Windows CE; elsewhere every copy counts as the single one.
+        If Not frmMain.IsWindowsCE Then Handle = New IntPtr(-1) : Return
         Handle = CreateEvent(IntPtr.Zero, True, False, sEventName)
         ' CreateEvent still returns a handle when the name already exists, but it sets a nonzero
         ' last error. Closing the handle then makes IsSingleInstance False.
@@ -46,7 +48,7 @@ Public Class SingleInstance
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        If Handle <> IntPtr.Zero Then CloseHandle(Handle)
+        If Handle <> IntPtr.Zero And frmMain.IsWindowsCE Then CloseHandle(Handle)
         ' Zeroing the handle means a second Dispose closes nothing twice.
         Handle = IntPtr.Zero
     End Sub

@@ -42,13 +42,24 @@ Partial Public Class frmMain
 #End Region
 
 #Region "API Calls"
+    Private Const SPI_GETPLATFORMTYPE As UInt32 = 257
+    Private Const SPI_GETOEMINFO As UInt32 = 258
+
+    <Runtime.InteropServices.DllImport("coredll.dll", CharSet:=Runtime.InteropServices.CharSet.Unicode, SetLastError:=True)> _
+    Private Shared Function SystemParametersInfo(ByVal uiAction As UInt32, ByVal uiParam As UInt32, ByVal pvParam As System.Text.StringBuilder, ByVal fWinIni As UInt32) As Integer
+    End Function
+
+    <Runtime.InteropServices.DllImport("coredll.dll", SetLastError:=True)> _
+    Private Shared Function SetSystemTime(ByRef lpSystemTime As SYSTEMTIME) As Boolean
+    End Function
+
     ''' <summary>
     ''' Reads a string setting into a 128-character buffer; a zero return from SystemParametersInfo
     ''' throws, so every platform check built on this can throw too.
     ''' </summary>
     Private Shared Function GetSystemParameter(ByVal uiParam As UInt32) As String
         Dim sb As _
-            Text.StringBuilder = New Text.StringBuilder(128)
+            System.Text.StringBuilder = New System.Text.StringBuilder(128)
         If SystemParametersInfo(uiParam, _
             CUInt(sb.Capacity), _
             sb, 0) = 0 Then
@@ -67,7 +78,7 @@ Partial Public Class frmMain
     End Function
 
     Public Shared Function GetHasRadio() As Boolean
-        Return File.Exists("\Windows\Phone.dll")
+        Return IO.File.Exists("\Windows\Phone.dll")
     End Function
 
 
@@ -131,7 +142,7 @@ Partial Public Class frmMain
         End Using
     End Sub
 
-    Private Sub frmMain_Closing(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs)
+    Private Sub frmMain_Closing(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
         Dim intResult As Integer = 0
         intResult = MsgBox("Are you sure you want to exit the program?", MsgBoxStyle.OkCancel)
         If intResult = MsgBoxResult.Ok Then
@@ -169,7 +180,7 @@ Partial Public Class frmMain
             End If
             ' The nine column widths are passed in this fixed order: House, Unit, CartSize,
             ' CartType, ServiceType, TicketStatus, RFID, SystemID, RouteID.
-            UpdateColWidthSettings(dgRouteData.TableStyles("RouteData").GridColumnStyles("House").Width, _
+            clsDatabase.UpdateColWidthSettings(dgRouteData.TableStyles("RouteData").GridColumnStyles("House").Width, _
                                    dgRouteData.TableStyles("RouteData").GridColumnStyles("Unit").Width, _
                                    dgRouteData.TableStyles("RouteData").GridColumnStyles("CartSize").Width, _
                                    dgRouteData.TableStyles("RouteData").GridColumnStyles("CartType").Width, _
@@ -178,7 +189,7 @@ Partial Public Class frmMain
                                    dgRouteData.TableStyles("RouteData").GridColumnStyles("RFID").Width, _
                                    dgRouteData.TableStyles("RouteData").GridColumnStyles("SystemID").Width, _
                                    dgRouteData.TableStyles("RouteData").GridColumnStyles("RouteID").Width)
-            CloseAndDisposeConnection()
+            clsDatabase.CloseAndDisposeConnection()
         Else
             ' Cancel keeps the form open with devices, GPS and the connection untouched.
             e.Cancel = True
@@ -208,9 +219,9 @@ Partial Public Class frmMain
             SetSystemTime(systime)
         End If
 
-        UpdateStreetComboBox(QueryDistinctStreetsStreets)
+        UpdateStreetComboBox(clsDatabase.QueryDistinctStreetsStreets)
         strComputerName = Net.Dns.GetHostName()
-        dgRouteData.DataSource = QueryByStreetRouteData(cboStreet.Text, strDeliveryFilter)
+        dgRouteData.DataSource = clsDatabase.QueryByStreetRouteData(cboStreet.Text, strDeliveryFilter)
         bIntermecDevice = CheckDeviceType()
         If bIntermecDevice Then
             ' Motorola handhelds also pass CheckDeviceType, so an OEM string containing "rola"
@@ -225,7 +236,6 @@ Partial Public Class frmMain
             MoveControlsUp()
             dgRouteData.SelectionBackColor = SystemColors.ActiveCaption
             dgRouteData.SelectionForeColor = SystemColors.ActiveCaptionText
-            btnClearComment.Enabled = False
         End If
         GPSReceiver = New GPSReceiver
         RFID_Connect(False)
@@ -269,15 +279,15 @@ errorhandler:
             ' The option decides whether streets whose addresses are all delivered still appear in
             ' the list.
             If OptionsIncludeDeliveredAddresses.Checked = True Then
-                UpdateStreetComboBox(QueryDistinctStreetsStreets)
+                UpdateStreetComboBox(clsDatabase.QueryDistinctStreetsStreets)
             Else
-                UpdateStreetComboBox(QueryDistinctUndeliveredStreetsStreets)
+                UpdateStreetComboBox(clsDatabase.QueryDistinctUndeliveredStreetsStreets)
             End If
         Else
             If OptionsIncludeDeliveredAddresses.Checked = True Then
-                UpdateStreetComboBox(QueryDistinctStreetByRouteStreets(cboRoute.Text))
+                UpdateStreetComboBox(clsDatabase.QueryDistinctStreetByRouteStreets(cboRoute.Text))
             Else
-                UpdateStreetComboBox(QueryDistinctStreetByRouteOpenTicketsStreets(cboRoute.Text))
+                UpdateStreetComboBox(clsDatabase.QueryDistinctStreetByRouteOpenTicketsStreets(cboRoute.Text))
             End If
         End If
         Exit Sub
@@ -363,16 +373,16 @@ errorhandler:
         Try
             ' Transactions for the scanned tag are loaded once and used by every service type
             ' below.
-            records = QueryByRFIDTransactions(strReturnedRFIDTag)
+            records = clsDatabase.QueryByRFIDTransactions(strReturnedRFIDTag)
 
             If strSelectedServiceType.ToUpper = SERVICE_TYPE_DELIVERY Then
                 ' On Yes, the previous address is put back in route data as not completed and its
                 ' transaction is deleted, so the cart is recorded at only one address.
                 If records.Length >= 1 Then
-                    objResult = MsgBox("Cart already delivered to: " & records.Address(0) & " " & records.Unit(0) & " at " & records.DateTimeValue(0) & vbCrLf & "Do you want to remove this container from " & records.Address(0) & " " & records.Unit(0) & " and assign it to " & strSelectedHouse & " " & cboStreet.Text & "?", vbYesNo, "Warning")
+                    objResult = MsgBox("Cart already delivered to: " & records.Address(0) & " " & records.Suffix(0) & " at " & records.DateTimeValue(0) & vbCrLf & "Do you want to remove this container from " & records.Address(0) & " " & records.Suffix(0) & " and assign it to " & strSelectedHouse & " " & cboStreet.Text & "?", vbYesNo, "Warning")
                     If objResult = vbYes Then
-                        InsertRecordRouteData(records.Unit(0), records.Address(0), DELIVERY_NOT_COMPLETED, records.SystemID(0), "", records.Suffix(0), strSelectedServiceType, records.ContainerSize(0), records.AddressType(0), strCustomerTixID)
-                        DeleteByRFIDTransactions(strReturnedRFIDTag)
+                        clsDatabase.InsertRecordRouteData(records.Street(0), records.Address(0), DELIVERY_NOT_COMPLETED, records.SystemID(0), "", records.Suffix(0), strSelectedServiceType, records.ContainerSize(0), records.AddressType(0), strCustomerTixID)
+                        clsDatabase.DeleteByRFIDTransactions(strReturnedRFIDTag)
                         StatusBar.Text = "Cart removed from previous address"
                     Else
                         StatusBar.Text = "Cart Already Delivered!"

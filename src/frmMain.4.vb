@@ -20,8 +20,11 @@ Partial Public Class frmMain
     ''' This is written both as the transaction status and as the route data delivery status.
     ''' </summary>
     Public Const DELIVERY_COMPLETED As String = "COMPLETED"
+    Public Const DELIVERY_UNSUCCESSFUL As String = "UNSUCCESSFUL"
+    Public Const SERVICE_TYPE_DELIVERY As String = "DEL"
+    Public Const SERVICE_TYPE_REPAIR As String = "REPAIR"
 
-    Public clsDatabase As Database
+    Public clsDatabase As New Database
     Public GPSReceiver As GPSReceiver
 
     Private Const PICTURES_FOLDER As String = ".\Completed Tickets\Pictures\"
@@ -45,17 +48,17 @@ Partial Public Class frmMain
     ''' <summary>
     ''' This holds the distinct tags from the current read. ReadRFID clears it after every read.
     ''' </summary>
-    Public lstRFIDTagsRead As List(Of String)
+    Public lstRFIDTagsRead As New List(Of String)
 
-    Private bLowToHigh As Boolean
+    Private bLowToHigh As Boolean = True
 
     Private bAuditModeEnabled As Boolean
 
     Private bCameraConnected As Boolean
 
-    Private bMainFormOnTop As Boolean
+    Private bMainFormOnTop As Boolean = True
 
-    Private strDeliveryFilter As String
+    Private strDeliveryFilter As String = DELIVERY_NOT_COMPLETED
 
     ''' <summary>
     ''' This is empty until ReadRFID finds exactly one tag, and it is cleared again at each trigger
@@ -74,6 +77,12 @@ Partial Public Class frmMain
     Public strSelectedUnit As String
 
     Public strSelectedSystemID As String
+
+    Public strSelectedDeliveryStatus, strSelectedStreet, strUnsuccessfulSerialNumber As String
+
+    Public bRepairFormCompleted, bPasswordAccepted, bCompleteWNoRFID As Boolean
+
+    Public CurrentDateTime As Date
 
     Private strSelectedRFID, strSelectedServiceType, strCustomerTixID As String
 

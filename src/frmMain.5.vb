@@ -1,6 +1,5 @@
 Option Explicit On
 
-Imports Handheld_RFID.clsDatabase
 Imports Newtonsoft
 
 Partial Public Class frmMain
@@ -18,7 +17,7 @@ Partial Public Class frmMain
         Do Until True = False
 
             ' get the settings from the DB
-            Settings = QuerySettings()
+            Settings = clsDatabase.QuerySettings()
             ' An empty CartSizes is taken to mean no settings row exists. Every default set below
             ' has a non-empty cart size list, so the re-query can pass this check.
             If Settings.CartSizes <> "" Then Exit Do ' database returned valid values, exit the loop
@@ -26,16 +25,16 @@ Partial Public Class frmMain
             If bIntermecDevice Then
                 ' Intermec and Motorola defaults use power 100, other devices use 0. All lists end
                 ' in a comma, which the parsing below trims.
-                InsertRecordSettings(100, False, "96 Gallon,64 Gallon,35 Gallon,32 Gallon,", _
+                clsDatabase.InsertRecordSettings(100, False, "96 Gallon,64 Gallon,35 Gallon,32 Gallon,", _
                     "Recycle,Trash,Yard,Organics,Bear,", _
                     "Customer Change,Owner Refused,Vacant Lot,Unoccupied,Commercial,Cannot Find Address,No RFID Tag,Cart Not Out,", 45, 25, 55, 55, 75, 85, 160, 60, 60, False, False, False, "COM7", "Inventory,Delivered,", "NA,")
             ElseIf Not bMotorolaDevice Then
-                InsertRecordSettings(0, False, "96 Gallon,64 Gallon,35 Gallon,32 Gallon,", _
+                clsDatabase.InsertRecordSettings(0, False, "96 Gallon,64 Gallon,35 Gallon,32 Gallon,", _
                     "Recycle,Trash,Yard,Organics,Bear,", _
                     "Customer Change,Owner Refused,Vacant Lot,Unoccupied,Commercial,Cannot Find Address,No RFID Tag,Cart Not Out,", 45, 25, 55, 55, 75, 85, 160, 60, 60, False, False, False, "COM7", "Inventory,Delivered,", "NA,")
             Else
                 ' else, this is a Motorola device
-                InsertRecordSettings(100, False, "96 Gallon,64 Gallon,35 Gallon,32 Gallon,", _
+                clsDatabase.InsertRecordSettings(100, False, "96 Gallon,64 Gallon,35 Gallon,32 Gallon,", _
                     "Recycle,Trash,Yard,Organics,Bear,", _
                     "Customer Change,Owner Refused,Vacant Lot,Unoccupied,Commercial,Cannot Find Address,No RFID Tag,Cart Not Out,", 45, 25, 55, 55, 75, 85, 160, 60, 60, False, False, False, "COM7", "Inventory,Delivered,", "NA,")
             End If
@@ -92,19 +91,19 @@ Partial Public Class frmMain
             frmRFIDGPSOptions.chkGPSEnable.Checked = True
         End If
         ' set the service menu button enabled property
-        If (bDisableAddService) Then
+        If (Settings.AddServiceDisable) Then
             DatabaseAddAddress.Enabled = False
         Else
             DatabaseAddAddress.Enabled = True
         End If
         'set the service center menu button enabled propery
-        If (bEnableServiceCenter) Then
+        If (Settings.ServiceCenterEnable) Then
             ServiceCentersMenu.Enabled = True
         Else
             ServiceCentersMenu.Enabled = False
         End If
         'set the enabled property on the cboType and cboCartSize
-        If (bDisableCartSizeType = True) Then
+        If (Settings.CartSizeTypeDisable = True) Then
             ' One setting locks both combos together.
             cboType.Enabled = False
             cboCartSize.Enabled = False
@@ -261,7 +260,7 @@ Partial Public Class frmMain
         Try
             ' Get the number of rows here
             If Not ExportFormat = 5 Then
-                AllTransactions = QueryAllTransactions()
+                AllTransactions = clsDatabase.QueryAllTransactions()
                 ' Records is the last row index: 3 rows give 2, no rows give -1.
                 Records = AllTransactions.Rows.Count - 1
                 ' Kept so each loop can leave the newline off the final row. The files end without
@@ -646,7 +645,7 @@ Partial Public Class frmMain
                     ' make sure to delete all entries in the inventory table if the user requests
                     Dim allTransInventory As New DataTable
                     Dim strMFG As String()
-                    allTransInventory = QueryAllTagsInventory()
+                    allTransInventory = clsDatabase.QueryAllTagsInventory()
                     ' Same last-index rule as above. An empty inventory gives -1 and a progress
                     ' maximum of 0.
                     Records = allTransInventory.Rows.Count - 1
@@ -756,7 +755,7 @@ Partial Public Class frmMain
                     Dim DeleteInvConfirm As MsgBoxResult
                     DeleteInvConfirm = MsgBox("Export Complete!" & vbCrLf & "Would you like to remove the inventory data from the handheld database?", MsgBoxStyle.YesNo)
                     If DeleteInvConfirm = MsgBoxResult.Yes Then
-                        DeleteInventory()
+                        clsDatabase.DeleteInventory()
                         ' The scan form list is cleared so it matches the emptied table.
                         frmScanInventory.lstRFIDTags.Items.Clear()
                     End If

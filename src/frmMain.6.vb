@@ -18,6 +18,12 @@ Partial Public Class frmMain
     ''' literally, so a change here must be made there as well.
     ''' </summary>
     Public Const IMPORT_FOLDER As String = ".\New Tickets\"
+    Public Const EXPORT_FOLDER As String = ".\Completed Tickets"
+    Public Const EXPORT_FILE As String = ".\Completed Tickets\Export_"
+    Public Const EXPORT_FILE_CID As String = ".\Completed Tickets\Export_CID_"
+    Public Const EXPORT_FILE_MRO As String = ".\Completed Tickets\Export_MRO_"
+    Public Const EXPORT_INVENTORY_FOLDER As String = ".\Completed Inventory"
+    Public Const EXPORT_FILE_INVENTORY As String = ".\Completed Inventory\Export_Inventory_"
     ''' <summary>
     ''' Rows per batch sent to BulkInsertRouteData while reading the merged file.
     ''' </summary>
@@ -27,8 +33,8 @@ Partial Public Class frmMain
     Private strSelectedCartSize As String 'last read Cart Size
 
     'RFID Options
-    Public lstCartSizes As List(Of String)
-    Public lstCartTypes As List(Of String)
+    Public lstCartSizes As New List(Of String)
+    Public lstCartTypes As New List(Of String)
 
     ''' <summary>
     ''' Both import routines rely on this column order in their positional Rows.Add calls.

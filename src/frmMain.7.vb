@@ -1,4 +1,3 @@
-Imports Handheld_RFID.ProcessInfo.Info
 Imports Microsoft.WindowsCE.Forms
 Imports AT570UHF_NET
 Imports Intermec.DataCollection.RFID
@@ -23,6 +22,7 @@ Partial Public Class frmMain
     Public strInventoryStatus As String
     Public strInventoryLocations As String
     Public strUnsuccessfulReasons As String
+    Public strMotorollaCOMPort As String
 
     ''' <summary>
     ''' Reloads the grid for the current street using the chosen order (bLowToHigh) and parity menu.
@@ -239,6 +239,7 @@ Partial Public Class frmMain
 
     Private Sub mnuProgramSettings_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuProgramSettings.Click
         frmSettings.ShowDialog()
+        ReadConfigurationSettings()
     End Sub
 
     Private Sub mnuSyncTickets_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSyncTickets.Click

@@ -19,7 +19,7 @@ Partial Class frmRFIDGPSOptions
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
-        Dim resources As System.ComponentModel.Design.ComponentResourceManager = New System.ComponentModel.Design.ComponentResourceManager(GetType(frmRFIDGPSOptions))
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmRFIDGPSOptions))
         Me.lblRFIDPower = New System.Windows.Forms.Label
         Me.cboPowerLevel = New System.Windows.Forms.ComboBox
         Me.chkGPSEnable = New System.Windows.Forms.CheckBox
