@@ -10,6 +10,16 @@ Public Class Server
     Dim clsSettings As New SettingsInformation
 
     ''' <summary>
+    ''' Every request's address goes through here. When App.config's ServerAddress is set,
+    ''' https://<host>/<path> (or http://) becomes <ServerAddress><host>/<path>; empty keeps the url.
+    ''' </summary>
+    Public Shared Function ServerUrl(ByVal url As String) As String
+        Dim strServerAddress As String = System.Configuration.ConfigurationManager.AppSettings("ServerAddress")
+        If String.IsNullOrEmpty(strServerAddress) Then Return url
+        Return strServerAddress & url.Substring(url.IndexOf("://") + 3)
+    End Function
+
+    ''' <summary>
     ''' Posts a multipart request with each nvc entry as a part and the file as the last part.
     ''' Returns True only when the server answers without error; any failure gives False.
     ''' </summary>
@@ -20,7 +30,7 @@ Public Class Server
 
         Dim bResult As Boolean = False
         Dim strUri As String = "https://" & fieldsite & ".routeportal.example/api/upload/files/"
-        Dim httpreq As HttpWebRequest = CType(System.Net.HttpWebRequest.Create(strUri), System.Net.HttpWebRequest)
+        Dim httpreq As HttpWebRequest = CType(System.Net.HttpWebRequest.Create(ServerUrl(strUri)), System.Net.HttpWebRequest)
 
         Try
 
@@ -113,6 +123,7 @@ Public Class Server
 
                 'This is the payload from the webserver that we get in response to the http POST.
                 reader2.ReadToEnd()
+                response.Close() ' frees the connection: with ServerAddress every request shares one
                 bResult = True
             Catch wex As System.Exception
                 If response IsNot Nothing Then
@@ -186,7 +197,7 @@ Public Class Server
             Dim AuthToken As String
             Dim response As String
 
-            request = CType(System.Net.HttpWebRequest.Create(uri), System.Net.HttpWebRequest)
+            request = CType(System.Net.HttpWebRequest.Create(ServerUrl(uri.OriginalString)), System.Net.HttpWebRequest)
 
             AuthToken = "Token " & token
             strXAuthorization = Convert.ToBase64String(System.Text.Encoding.[Default].GetBytes(AuthToken))
@@ -221,7 +232,7 @@ Public Class Server
         Dim responsePayload As String = ""
         Try
             'Create the request
-            Dim request As System.Net.HttpWebRequest = CType(System.Net.HttpWebRequest.Create(uri), System.Net.HttpWebRequest)
+            Dim request As System.Net.HttpWebRequest = CType(System.Net.HttpWebRequest.Create(ServerUrl(uri.OriginalString)), System.Net.HttpWebRequest)
             'Set the content type and the method of the request.
             request.ContentType = contentType
             request.Method = method
@@ -280,7 +291,7 @@ Public Class Server
             ' Updates status on frmSynchronize from the calling thread.
             frmSynchronize.txtStatus.Text = "Authorization Success..."
 
-            request = CType(System.Net.HttpWebRequest.Create(url), System.Net.HttpWebRequest)
+            request = CType(System.Net.HttpWebRequest.Create(ServerUrl(url)), System.Net.HttpWebRequest)
             request.Method = "GET"
             request.Headers.Add("Authorization", AuthToken)
             request.KeepAlive = True

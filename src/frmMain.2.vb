@@ -240,6 +240,7 @@ Partial Public Class frmMain
         GPSReceiver = New GPSReceiver
         RFID_Connect(False)
         ReadConfigurationSettings()
+        RefreshDataGrid(False)
 
         If Directory.Exists(IMPORT_FOLDER) = False Then Directory.CreateDirectory(IMPORT_FOLDER)
         If Directory.Exists(EXPORT_INVENTORY_FOLDER) = False Then Directory.CreateDirectory(EXPORT_INVENTORY_FOLDER)

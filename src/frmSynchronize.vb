@@ -601,7 +601,7 @@ Public Class frmSynchronize
         Dim bInternet As Boolean = False
         Try
 
-            Dim myRequest As Net.HttpWebRequest = System.Net.WebRequest.Create("http://www.google.com")
+            Dim myRequest As Net.HttpWebRequest = System.Net.WebRequest.Create(Server.ServerUrl("http://www.google.com"))
             Dim myWebResponse As Net.HttpWebResponse = myRequest.GetResponse()
 
             myRequest.Abort()

@@ -137,7 +137,6 @@ Module Program
             Return
         End If
 
-        Dim method As String = context.Request.HttpMethod
         Select Case domain & apiPath
             Case "routeportal.example/api/token/"
                 If RequireMethod(context, "POST") Then Login(context, site)

@@ -1,0 +1,58 @@
+''' <summary>The Database class on the shipped schema, through the SQL CE replacement.</summary>
+Public Class DatabaseTests
+
+    Private Shared Function Houses(table As DataTable) As String
+        Return String.Join(",", table.Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("House"))))
+    End Function
+
+    <Fact>
+    Public Sub AddressesAreListedByStreetInHouseOrderAndBySide()
+        RunningProgram.FreshDatabase()
+        Dim db As New Database
+        For Each house As String In {"10", "9", "3", "12"}
+            Assert.True(db.InsertRecordRouteData("Oak St", house, "OPEN", "S" & house, "", "", "DEL", "96", "Refuse", ""))
+        Next
+        db.InsertRecordRouteData("Elm St", "5", "OPEN", "E5", "", "", "DEL", "96", "Refuse", "")
+        db.InsertRecordRouteData("Oak St", "7", "COMPLETED", "S7", "", "", "DEL", "96", "Refuse", "")
+        Assert.Equal("3,9,10,12", Houses(db.QueryByStreetRouteData("Oak St", "OPEN")))
+        Assert.Equal("3,7,9,10,12", Houses(db.QueryByStreetRouteData("oak st", "%")))
+        Assert.Equal("10,12", Houses(db.QueryByStreetEvenRouteData("Oak St", "OPEN")))
+        db.CloseAndDisposeConnection()
+        Assert.Equal("", RunningProgram.ErrorLog())
+    End Sub
+
+    <Fact>
+    Public Sub SettingsWrittenOnceReadBack()
+        RunningProgram.FreshDatabase()
+        Dim db As New Database
+        Assert.True(db.InsertRecordSettings(25, True, "96 Gallon,", "Refuse,", "Vacant Lot,", 45, 25, 55, 55, 75, 85, 160, 60, 60, True, False, True, "COM7", "Inventory,", "NA,"))
+        Dim settings As SettingsInformation = db.QuerySettings()
+        Assert.Equal(25, settings.RFIDPower)
+        Assert.True(settings.GPSEnable)
+        Assert.Equal("96 Gallon,", settings.CartSizes)
+        Assert.Equal("Refuse,", settings.ServiceTypes)
+        Assert.Equal(160, settings.RFIDColWidth)
+        Assert.True(settings.CartSizeTypeDisable)
+        Assert.False(settings.AddServiceDisable)
+        Assert.True(settings.ServiceCenterEnable)
+        Assert.Equal("COM7", settings.MotorollaCOMPort)
+        Assert.Equal("NA,", settings.InventoryLocations)
+        db.CloseAndDisposeConnection()
+    End Sub
+
+    <Fact>
+    Public Sub ImportDropsAndRebuildsTheRouteDataIndexes()
+        RunningProgram.FreshDatabase()
+        Dim db As New Database
+        Dim names As List(Of String) = New List(Of String)(db.QueryAllIndexesRouteData())
+        Assert.Contains("NCI_Street", names)
+        For Each name As String In names
+            Assert.True(db.DropIndexRouteData(name))
+        Next
+        Assert.Empty(db.QueryAllIndexesRouteData())
+        Assert.True(db.CreateIndexRouteData("NCI_Street", "Street"))
+        Assert.Equal({"NCI_Street"}, db.QueryAllIndexesRouteData().ToArray())
+        db.CloseAndDisposeConnection()
+        Assert.Equal("", RunningProgram.ErrorLog())
+    End Sub
+End Class

@@ -1,0 +1,144 @@
+Imports System.Reflection
+Imports System.Threading
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Starts the program as its Sub Main does, on a UI thread of its own, in a fresh working folder
+''' over a fresh database made from the shipped schema, and answers its dialogs from the test side.
+''' </summary>
+Public Class RunningProgram
+    Implements IDisposable
+
+    Public Shared ReadOnly ExeFolder As String = Path.GetDirectoryName(GetType(frmMain).Assembly.Location)
+    Public ReadOnly Folder As String
+    Public Main As frmMain
+    Private ReadOnly ui As Thread
+    Private pending As IAsyncResult
+
+    ''' <summary>A fresh database and working folder; seed runs on the database before the program starts.</summary>
+    Public Shared Function FreshDatabase(Optional seed As String = "") As String
+        Dim db As String = Path.Combine(ExeFolder, "SQLMobileDB.sdf")
+        If IO.File.Exists(db) Then IO.File.Delete(db)
+        Dim p As New ProcessStartInfo("sqlite3", """" & db & """") With {.RedirectStandardInput = True, .UseShellExecute = False}
+        Using proc As Process = Process.Start(p)
+            proc.StandardInput.Write(IO.File.ReadAllText(Path.Combine(ExeFolder, "SQLMobileDB.sql")) & seed)
+            proc.StandardInput.Close()
+            proc.WaitForExit()
+        End Using
+        Dim log As String = Path.Combine(ExeFolder, "errorlog.txt")
+        If IO.File.Exists(log) Then IO.File.Delete(log)
+        Dim work As String = Path.Combine(Path.GetTempPath(), "cartlogic-tests", Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(work)
+        Environment.CurrentDirectory = work
+        Return work
+    End Function
+
+    Public Shared Function Query(sql As String) As String
+        Dim p As New ProcessStartInfo("sqlite3", """" & Path.Combine(ExeFolder, "SQLMobileDB.sdf") & """ """ & sql & """") With {.RedirectStandardOutput = True, .UseShellExecute = False}
+        Using proc As Process = Process.Start(p)
+            Dim text As String = proc.StandardOutput.ReadToEnd()
+            proc.WaitForExit()
+            Return text.Trim()
+        End Using
+    End Function
+
+    Public Sub New(Optional seed As String = "", Optional tags As String = "")
+        Folder = FreshDatabase(seed)
+        IO.File.WriteAllText(Path.Combine(Folder, "tags.txt"), tags)
+        Dim idle As Boolean = False
+        Dim onIdle As EventHandler = Sub() idle = True
+        ui = New Thread(Sub()
+                            AddHandler Application.Idle, onIdle
+                            frmMain.Main()
+                            RemoveHandler Application.Idle, onIdle
+                        End Sub)
+        ui.SetApartmentState(ApartmentState.STA)
+        ui.IsBackground = True
+        ui.Start()
+        WaitUntil(Function() idle)
+        Main = Application.OpenForms.OfType(Of frmMain).FirstOrDefault()
+    End Sub
+
+    Public Shared Sub WaitUntil(condition As Func(Of Boolean), Optional seconds As Integer = 20)
+        Dim stopAt As Date = Date.Now.AddSeconds(seconds)
+        Do Until condition()
+            If Date.Now > stopAt Then Throw New TimeoutException("The program did not get there in time.")
+            Thread.Sleep(50)
+        Loop
+    End Sub
+
+    ''' <summary>The modal window on top (a message box or a form shown with ShowDialog), or Nothing.</summary>
+    Public Shared Function Dialog() As Form
+        Return Application.OpenForms.OfType(Of Form)().LastOrDefault(Function(f) f.Visible AndAlso f.Modal)
+    End Function
+
+    ''' <summary>Runs a user's action on the UI thread; returns when it has ended or waits on a dialog.</summary>
+    Public Sub Act(action As Action)
+        Dim before As Form = Dialog()
+        pending = Main.BeginInvoke(action)
+        WaitUntil(Function() pending.IsCompleted OrElse (Dialog() IsNot Nothing AndAlso Dialog() IsNot before))
+        If pending.IsCompleted Then Main.EndInvoke(pending)
+    End Sub
+
+    Public Sub Click(item As MenuItem)
+        Act(Sub() item.PerformClick())
+    End Sub
+
+    ''' <summary>Runs code on the UI thread and returns its value.</summary>
+    Public Function OnUi(Of T)(f As Func(Of T)) As T
+        Return DirectCast(Main.Invoke(f), T)
+    End Function
+
+    ''' <summary>The text of the message box on top.</summary>
+    Public Function Message() As String
+        WaitUntil(Function() TypeOf Dialog() Is Form AndAlso Dialog().GetType().Name = "MessageBoxForm")
+        Dim box As Form = Dialog()
+        Return CStr(box.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(box))
+    End Function
+
+    ''' <summary>Clicks a button of the dialog on top, then waits for the next dialog or the end of the action.</summary>
+    Public Sub Answer(button As String)
+        Dim box As Form = Dialog()
+        Assert.NotNull(box)
+        Dim target As Button = FindControls(Of Button)(box).First(Function(b) b.Text.Replace("&", "") = button)
+        box.BeginInvoke(New Action(Sub() target.PerformClick()))
+        WaitUntil(Function() Not box.Visible OrElse box.IsDisposed)
+        WaitUntil(Function() (pending IsNot Nothing AndAlso pending.IsCompleted) OrElse Dialog() IsNot Nothing)
+    End Sub
+
+    ''' <summary>Checks the message box's text, then clicks the button.</summary>
+    Public Sub Reply(expected As String, button As String)
+        Assert.Contains(expected, Message())
+        Answer(button)
+    End Sub
+
+    Public Shared Function FindControls(Of T As Control)(parent As Control) As IEnumerable(Of T)
+        Dim found As New List(Of T)
+        For Each c As Control In parent.Controls
+            If TypeOf c Is T Then found.Add(DirectCast(c, T))
+            found.AddRange(FindControls(Of T)(c))
+        Next
+        Return found
+    End Function
+
+    ''' <summary>The lines of the error log the program writes beside its exe.</summary>
+    Public Shared Function ErrorLog() As String
+        Dim log As String = Path.Combine(ExeFolder, "errorlog.txt")
+        Return If(IO.File.Exists(log), IO.File.ReadAllText(log), "")
+    End Function
+
+    ''' <summary>Ends the program through File > Exit and its prompt.</summary>
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Do While Dialog() IsNot Nothing AndAlso Dialog() IsNot Main
+            Dim box As Form = Dialog()
+            box.Invoke(New Action(Sub() box.Close()))
+            WaitUntil(Function() Not box.Visible OrElse box.IsDisposed)
+        Loop
+        If Main IsNot Nothing AndAlso Not Main.IsDisposed Then
+            Click(Main.FileExit)
+            If Dialog() IsNot Nothing Then Answer("OK")
+        End If
+        ui.Join(10000)
+    End Sub
+End Class
