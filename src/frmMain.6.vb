@@ -14,8 +14,7 @@ Partial Public Class frmMain
     Public Const DELIVERY_UPLOADED As String = "UPLOADED"
     Public Const DELIVERY_REQUESTED As String = "REQUESTED"
     ''' <summary>
-    ''' Relative to the working directory. The skip test in both import routines repeats this prefix
-    ''' literally, so a change here must be made there as well.
+    ''' Relative to the working directory.
     ''' </summary>
     Public Const IMPORT_FOLDER As String = ".\New Tickets\"
     Public Const EXPORT_FOLDER As String = ".\Completed Tickets"
@@ -108,12 +107,12 @@ Partial Public Class frmMain
 
             For Each fileText As String In TxtFiles
 
-                ' Compared as exact strings against what GetFiles returned, so any difference in
-                ' case or prefix defeats the skip. ImportFormat.txt is left in place.
+                ' Compared by file name only, as GetFiles joins the folder its own way off
+                ' Windows. ImportFormat.txt is left in place.
                 ' OutputFile.txt is skipped because it is the merge target, already open for
                 ' writing.
-                If (fileText = ".\New Tickets\OutputFile.txt" _
-                   Or fileText = ".\New Tickets\ImportFormat.txt") Then
+                If (Path.GetFileName(fileText) = "OutputFile.txt" _
+                   Or Path.GetFileName(fileText) = "ImportFormat.txt") Then
 
                     Continue For
 
@@ -440,8 +439,8 @@ ExitImplementation:
 
             For Each fileText As String In TxtFiles
 
-                If (fileText = ".\New Tickets\OutputFile.txt" _
-                   Or fileText = ".\New Tickets\ImportFormat.txt") Then
+                If (Path.GetFileName(fileText) = "OutputFile.txt" _
+                   Or Path.GetFileName(fileText) = "ImportFormat.txt") Then
 
                     Continue For
 

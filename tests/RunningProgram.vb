@@ -46,6 +46,7 @@ Public Class RunningProgram
     Public Sub New(Optional seed As String = "", Optional tags As String = "")
         Folder = FreshDatabase(seed)
         IO.File.WriteAllText(Path.Combine(Folder, "tags.txt"), tags)
+        If BeforeStart IsNot Nothing Then BeforeStart(Folder) : BeforeStart = Nothing
         Dim idle As Boolean = False
         Dim onIdle As EventHandler = Sub() idle = True
         ui = New Thread(Sub()
@@ -141,4 +142,7 @@ Public Class RunningProgram
         End If
         ui.Join(10000)
     End Sub
+
+    ''' <summary>Runs once on the next program's working folder before it starts (e.g. to put files there).</summary>
+    Public Shared BeforeStart As Action(Of String)
 End Class
