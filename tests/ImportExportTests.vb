@@ -3,9 +3,10 @@ Public Class ImportExportTests
 
     Private Const Header As String = "SystemID,StreetName,HouseNumber,UnitNumber,ServiceType,RFID,CartSize,CartType,TicketStatus"
     Private Const Tag1 As String = "E2801160600002086E1A0E3B"
+    Private Const Tag2 As String = "E2801160600002086E1A0E3C"
     Private Const Transactions As String =
         "INSERT INTO Transactions VALUES ('Ash St','12','96','Refuse','" & Tag1 & "','40.1','-75.2','','','COMPLETED','DEL','S1','2026-03-04 09:15:00','driver1','B',1,'C77')," &
-        "('Elm St','5','64','Recycle','E2801160600002086E1A0E3C',NULL,NULL,'Lid','cracked','UNSUCCESSFUL-Vacant Lot','REPAIR','S2','2026-03-04 10:30:05','driver1','',2,'');"
+        "('Elm St','5','64','Recycle','" & Tag2 & "',NULL,NULL,'Lid','cracked','UNSUCCESSFUL-Vacant Lot','REPAIR','S2','2026-03-04 10:30:05','driver1','',2,'');"
     Private Const Line1 As String = "S1,Ash St,12,B,DEL,"
     Private Const Line1End As String = ",96,Refuse,COMPLETED,03/04/2026 09:15:00,driver1,40.1,-75.2,,"
     Private Const Line2End As String = ",64,Recycle,UNSUCCESSFUL-Vacant Lot,03/04/2026 10:30:05,driver1,,,Lid,cracked"
@@ -65,7 +66,7 @@ Public Class ImportExportTests
     Public Sub ExportToText()
         Using app As New RunningProgram(Transactions)
             Assert.Equal({Header.Replace("CartSize,CartType", "ContainerSize,ContainerType") & ",DateTime,UserName,Latitude,Longitude,BrokenComponent,Comments",
-                          Line1 & Tag1 & Line1End, "S2,Elm St,5,,REPAIR,E2801160600002086E1A0E3C" & Line2End}, Export(app, app.Main.FileExporttoText, "Export_*.txt"))
+                          Line1 & Tag1 & Line1End, "S2,Elm St,5,,REPAIR," & Tag2 & Line2End}, Export(app, app.Main.FileExporttoText, "Export_*.txt"))
             Assert.Equal("Export TXT Complete! -> 2 records", app.OnUi(Function() app.Main.StatusBar.Text))
         End Using
     End Sub
@@ -83,7 +84,7 @@ Public Class ImportExportTests
     Public Sub ExportToMro4()
         Using app As New RunningProgram(Transactions)
             Assert.Equal({"S1" & vbTab & Tag1 & vbTab & "96Refuse" & vbTab & "driver1" & vbTab & "20260304" & vbTab & "091500" & vbTab & "40.1" & vbTab & "-75.2",
-                          "S2" & vbTab & "E2801160600002086E1A0E3C" & vbTab & "64Recycle" & vbTab & "driver1" & vbTab & "20260304" & vbTab & "103005" & vbTab & vbTab},
+                          "S2" & vbTab & Tag2 & vbTab & "64Recycle" & vbTab & "driver1" & vbTab & "20260304" & vbTab & "103005" & vbTab & vbTab},
                          Export(app, app.Main.FileExporttoRMO4, "Export_MRO_*.txt"))
         End Using
     End Sub
@@ -111,13 +112,13 @@ Public Class ImportExportTests
 
     <Fact>
     Public Sub ExportScannedInventoryThenDeleteIt()
-        Using app As New RunningProgram("INSERT INTO Inventory VALUES ('" & Tag1 & "','Inventory','96','Refuse','12-Main St-B','03/04/2026 09:15:00'),('E2801160600002086E1A0E3C','Delivered','64','Recycle','NA','03/05/2026 08:00:00');")
+        Using app As New RunningProgram("INSERT INTO Inventory VALUES ('" & Tag1 & "','Inventory','96','Refuse','12-Main St-B','03/04/2026 09:15:00'),('" & Tag2 & "','Delivered','64','Recycle','NA','03/05/2026 08:00:00');")
             app.Click(app.Main.FileExportScannedInventory)
             app.Reply("Would you like to remove the inventory data", "Yes")
             Dim today As String = Date.Now.ToString("MM/dd/yyyy")
             Assert.Equal({"rfid, serial, size, cart_type,born_date, status, house, street, unit, date_delivered",
                           Tag1 & ",086E1A0E3B,96,Refuse," & today & ",Inventory,12,Main St,B,03/04/2026 09:15:00",
-                          "E2801160600002086E1A0E3C,086E1A0E3C,64,Recycle," & today & ",Delivered,,,,03/05/2026 08:00:00"},
+                          Tag2 & ",086E1A0E3C,64,Recycle," & today & ",Delivered,,,,03/05/2026 08:00:00"},
                          Written(app, "Export_Inventory_*.csv", "Completed Inventory"))
             Assert.Equal("0", RunningProgram.Query("SELECT COUNT(*) FROM Inventory"))
         End Using
