@@ -240,6 +240,7 @@ Partial Public Class frmMain
     Private Sub mnuProgramSettings_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuProgramSettings.Click
         frmSettings.ShowDialog()
         ReadConfigurationSettings()
+        RefreshDataGrid(False)
     End Sub
 
     Private Sub mnuSyncTickets_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSyncTickets.Click
