@@ -58,7 +58,7 @@ Partial Class frmAddInventoryLocationInput
         '
         Me.btnDone.Location = New System.Drawing.Point(74, 133)
         Me.btnDone.Name = "btnDone"
-        Me.btnDone.Size = New System.Drawing.Size(72, 20)
+        Me.btnDone.Size = New System.Drawing.Size(72, 22)
         Me.btnDone.TabIndex = 3
         Me.btnDone.Text = "Done"
         '

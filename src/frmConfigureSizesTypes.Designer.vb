@@ -35,7 +35,7 @@ Partial Class frmConfigureSizesTypes
         '
         Me.btnMoveDown.Location = New System.Drawing.Point(3, 209)
         Me.btnMoveDown.Name = "btnMoveDown"
-        Me.btnMoveDown.Size = New System.Drawing.Size(64, 20)
+        Me.btnMoveDown.Size = New System.Drawing.Size(64, 22)
         Me.btnMoveDown.TabIndex = 16
         Me.btnMoveDown.Text = "Move Dn"
         '
@@ -43,7 +43,7 @@ Partial Class frmConfigureSizesTypes
         '
         Me.btnMoveUp.Location = New System.Drawing.Point(3, 174)
         Me.btnMoveUp.Name = "btnMoveUp"
-        Me.btnMoveUp.Size = New System.Drawing.Size(64, 20)
+        Me.btnMoveUp.Size = New System.Drawing.Size(64, 22)
         Me.btnMoveUp.TabIndex = 15
         Me.btnMoveUp.Text = "Move Up"
         '
@@ -51,7 +51,7 @@ Partial Class frmConfigureSizesTypes
         '
         Me.btnRemove.Location = New System.Drawing.Point(3, 97)
         Me.btnRemove.Name = "btnRemove"
-        Me.btnRemove.Size = New System.Drawing.Size(64, 20)
+        Me.btnRemove.Size = New System.Drawing.Size(64, 22)
         Me.btnRemove.TabIndex = 14
         Me.btnRemove.Text = "Remove"
         '
@@ -59,7 +59,7 @@ Partial Class frmConfigureSizesTypes
         '
         Me.btnAdd.Location = New System.Drawing.Point(3, 59)
         Me.btnAdd.Name = "btnAdd"
-        Me.btnAdd.Size = New System.Drawing.Size(64, 20)
+        Me.btnAdd.Size = New System.Drawing.Size(64, 22)
         Me.btnAdd.TabIndex = 13
         Me.btnAdd.Text = "Add"
         '
