@@ -141,4 +141,14 @@ Public Class RunningProgram
         End If
         ui.Join(10000)
     End Sub
+
+    ''' <summary>Clicks a button of one of the program's forms; returns when the click and what follows it have ended or wait on a dialog.</summary>
+    Public Sub Press(button As Button)
+        Dim form As Form = button.FindForm()
+        Dim done As IAsyncResult = form.BeginInvoke(New Action(Sub() button.PerformClick()))
+        WaitUntil(Function() done.IsCompleted OrElse Dialog() IsNot form)
+        If done.IsCompleted Then form.EndInvoke(done)
+        Thread.Sleep(100)
+        OnUi(Function() True)
+    End Sub
 End Class
