@@ -33,7 +33,7 @@ Partial Public Class frmMain
         Dim GridCell As DataGridCell
         Dim bookmark As Integer
         Dim maximum As Integer
-        Dim selectedindex As Integer
+        Dim selectedindex As Integer = cboStreet.SelectedIndex
         Try
             ' CurrentRowIndex is -1 when the grid has no current row. That case is mapped to row 0
             ' below.
