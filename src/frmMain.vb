@@ -452,6 +452,7 @@ Partial Public Class frmMain
         Me.dgRouteData.Location = New System.Drawing.Point(0, 80)
         Me.dgRouteData.Name = "dgRouteData"
         Me.dgRouteData.RowHeadersVisible = False
+        Me.dgRouteData.ReadOnly = True
         Me.dgRouteData.SelectionBackColor = System.Drawing.SystemColors.Desktop
         Me.dgRouteData.SelectionForeColor = System.Drawing.SystemColors.Window
         Me.dgRouteData.Size = New System.Drawing.Size(237, 117)
