@@ -216,7 +216,7 @@ Partial Public Class frmMain
             ' minute.
             systime.wSecond = 0
             systime.wMilliseconds = 0
-            SetSystemTime(systime)
+            If IsWindowsCE Then SetSystemTime(systime)
         End If
 
         UpdateStreetComboBox(clsDatabase.QueryDistinctStreetsStreets)
