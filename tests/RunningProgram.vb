@@ -141,4 +141,12 @@ Public Class RunningProgram
         End If
         ui.Join(10000)
     End Sub
+
+    ''' <summary>Clicks a button of the program's dialog on top, then waits for the next dialog or the end of the action.</summary>
+    Public Sub Press(target As Button)
+        Dim box As Form = Dialog()
+        box.BeginInvoke(New Action(Sub() target.PerformClick()))
+        WaitUntil(Function() Dialog() IsNot box)
+        WaitUntil(Function() (pending IsNot Nothing AndAlso pending.IsCompleted) OrElse Dialog() IsNot Nothing)
+    End Sub
 End Class
