@@ -152,6 +152,7 @@ Public Class RunningProgram
         Dim done As IAsyncResult = form.BeginInvoke(New Action(Sub() button.PerformClick()))
         WaitUntil(Function() done.IsCompleted OrElse Dialog() IsNot form)
         If done.IsCompleted Then form.EndInvoke(done)
+        WaitUntil(Function() (pending Is Nothing OrElse pending.IsCompleted) OrElse Dialog() IsNot Nothing)
         Thread.Sleep(100)
         OnUi(Function() True)
     End Sub
