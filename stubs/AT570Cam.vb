@@ -4,7 +4,6 @@
 Imports System.Drawing
 Imports System.Drawing.Imaging
 Imports System.IO
-Imports System.Threading
 Imports System.Windows.Forms
 
 Namespace AT570CamLib_NET
@@ -53,9 +52,7 @@ Namespace AT570CamLib_NET
                 Catch ex As Exception
                 End Try
             End If
-            Dim ctx As SynchronizationContext = SynchronizationContext.Current
-            If Not TypeOf ctx Is WindowsFormsSynchronizationContext Then ctx = New WindowsFormsSynchronizationContext()
-            ctx.Post(Sub(state) RaiseEvent OnCameraStatus(CAPTURE_DONE), Nothing)
+            AT570UHF_NET.DeviceEvents.Post(Sub() RaiseEvent OnCameraStatus(CAPTURE_DONE))
         End Sub
 
         Public Function GetCaptureName() As String

@@ -3,7 +3,6 @@
 ' HANDHELD_TAGS environment variable, or else tags.txt in the current folder. Events come on the
 ' thread that made the call (the UI thread), after the call has returned.
 Imports System.IO
-Imports System.Threading
 Imports System.Windows.Forms
 
 Namespace AT570UHF_NET
@@ -68,7 +67,7 @@ Namespace AT570UHF_NET
             Dim thisRead As Integer = iRead
             For Each epc As String In TagsInField()
                 Dim data As String = PC_WORD & epc
-                Post(Sub()
+                DeviceEvents.Post(Sub()
                          If bReading And iRead = thisRead Then RaiseEvent GetMemoryData(data)
                      End Sub)
             Next
@@ -120,14 +119,7 @@ Namespace AT570UHF_NET
         End Function
 
         Private Sub Reply(ByVal text As String)
-            Post(Sub() RaiseEvent GetReply(text))
-        End Sub
-
-        ' Queues the event for the caller's message loop, so it runs after the call has returned.
-        Private Shared Sub Post(ByVal raise As Action)
-            Dim ctx As SynchronizationContext = SynchronizationContext.Current
-            If Not TypeOf ctx Is WindowsFormsSynchronizationContext Then ctx = New WindowsFormsSynchronizationContext()
-            ctx.Post(Sub(state) raise(), Nothing)
+            DeviceEvents.Post(Sub() RaiseEvent GetReply(text))
         End Sub
 
         Private Shared Function TagFilePath() As String
@@ -148,5 +140,20 @@ Namespace AT570UHF_NET
         End Function
 
     End Class
+
+    ''' <summary>Queues a device event for the message loop of the thread that made the call, so it
+    ''' runs there after the call has returned. (Mono's WindowsFormsSynchronizationContext posts to
+    ''' the first thread that used it, whatever thread asks.)</summary>
+    Friend Module DeviceEvents
+        <ThreadStatic> Private poster As Control
+
+        Friend Sub Post(ByVal raise As Action)
+            If poster Is Nothing Then
+                poster = New Control
+                poster.CreateControl()
+            End If
+            poster.BeginInvoke(raise)
+        End Sub
+    End Module
 
 End Namespace
