@@ -245,6 +245,7 @@ Partial Public Class frmMain
         If Directory.Exists(IMPORT_FOLDER) = False Then Directory.CreateDirectory(IMPORT_FOLDER)
         If Directory.Exists(EXPORT_INVENTORY_FOLDER) = False Then Directory.CreateDirectory(EXPORT_INVENTORY_FOLDER)
         If Directory.Exists(EXPORT_FOLDER) = False Then Directory.CreateDirectory(EXPORT_FOLDER)
+        If Directory.Exists(PICTURES_FOLDER) = False Then Directory.CreateDirectory(PICTURES_FOLDER)
         ' Delete files older than 30 days
         Dim diTriggers As New DirectoryInfo(EXPORT_FOLDER)
         Dim aryFiTriggers As FileInfo() = diTriggers.GetFiles()

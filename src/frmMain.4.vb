@@ -248,7 +248,7 @@ Partial Public Class frmMain
             ImageCaptured = New Bitmap(ATIDCamera.GetCaptureName)
 
             'Save the snapshot to the pictures folder
-            m_ImageCaptured.Save(PICTURES_FOLDER & strSelectedHouse & strSelectedUnit & cboStreet.Text & "_" & DateTime.Now.ToString("MMddyyyyHHmmss") & ".jpg", System.Drawing.Imaging.ImageFormat.Jpeg)
+            m_ImageCaptured.Save(IO.Path.GetFullPath(PICTURES_FOLDER & strSelectedHouse & strSelectedUnit & cboStreet.Text & "_" & DateTime.Now.ToString("MMddyyyyHHmmss") & ".jpg"), System.Drawing.Imaging.ImageFormat.Jpeg)
 
             'Stop Capture Preview
             Me.ATIDCamera.PreviewStop()
