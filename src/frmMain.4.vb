@@ -39,11 +39,11 @@ Partial Public Class frmMain
 
     Public bMultiReadStop As Boolean
 
-    Public strLatitude, strLongitude, strGPSDateTime As String
+    Public strLatitude As String = "", strLongitude As String = "", strGPSDateTime As String
 
     Public strComments, strComputerName As String
 
-    Public strBrokenPart As String
+    Public strBrokenPart As String = ""
 
     ''' <summary>
     ''' This holds the distinct tags from the current read. ReadRFID clears it after every read.
@@ -536,6 +536,7 @@ Partial Public Class frmMain
                 transaction.Suffix(0) = strSelectedUnit
                 transaction.SystemID(0) = strSelectedSystemID
                 transaction.UserName(0) = strComputerName
+                transaction.CustomerTixID(0) = strCustomerTixID
 
                 clsDatabase.InsertRecordTransactions(transaction)
             Else
@@ -565,6 +566,7 @@ Partial Public Class frmMain
                         transaction.Suffix(0) = strSelectedUnit
                         transaction.SystemID(0) = strSelectedSystemID
                         transaction.UserName(0) = strComputerName
+                        transaction.CustomerTixID(0) = strCustomerTixID
 
                         clsDatabase.InsertRecordTransactions(transaction)
                     End If
