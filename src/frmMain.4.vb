@@ -39,11 +39,11 @@ Partial Public Class frmMain
 
     Public bMultiReadStop As Boolean
 
-    Public strLatitude, strLongitude, strGPSDateTime As String
+    Public strLatitude As String = "", strLongitude As String = "", strGPSDateTime As String
 
     Public strComments, strComputerName As String
 
-    Public strBrokenPart As String
+    Public strBrokenPart As String = ""
 
     ''' <summary>
     ''' This holds the distinct tags from the current read. ReadRFID clears it after every read.
@@ -248,7 +248,7 @@ Partial Public Class frmMain
             ImageCaptured = New Bitmap(ATIDCamera.GetCaptureName)
 
             'Save the snapshot to the pictures folder
-            m_ImageCaptured.Save(PICTURES_FOLDER & strSelectedHouse & strSelectedUnit & cboStreet.Text & "_" & DateTime.Now.ToString("MMddyyyyHHmmss") & ".jpg", System.Drawing.Imaging.ImageFormat.Jpeg)
+            m_ImageCaptured.Save(IO.Path.GetFullPath(PICTURES_FOLDER & strSelectedHouse & strSelectedUnit & cboStreet.Text & "_" & DateTime.Now.ToString("MMddyyyyHHmmss") & ".jpg"), System.Drawing.Imaging.ImageFormat.Jpeg)
 
             'Stop Capture Preview
             Me.ATIDCamera.PreviewStop()
@@ -536,6 +536,7 @@ Partial Public Class frmMain
                 transaction.Suffix(0) = strSelectedUnit
                 transaction.SystemID(0) = strSelectedSystemID
                 transaction.UserName(0) = strComputerName
+                transaction.CustomerTixID(0) = strCustomerTixID
 
                 clsDatabase.InsertRecordTransactions(transaction)
             Else
@@ -565,6 +566,7 @@ Partial Public Class frmMain
                         transaction.Suffix(0) = strSelectedUnit
                         transaction.SystemID(0) = strSelectedSystemID
                         transaction.UserName(0) = strComputerName
+                        transaction.CustomerTixID(0) = strCustomerTixID
 
                         clsDatabase.InsertRecordTransactions(transaction)
                     End If
