@@ -51,12 +51,8 @@ Module Program
                 Case "--uploads" : UploadFolder = Path.GetFullPath(value) : i += 1
                 Case "--token-seconds" : TokenSeconds = CInt(value) : i += 1
                 Case Else
-                    If IsNumeric(args(i)) Then
-                        port = CInt(args(i))
-                    Else
-                        Console.Error.WriteLine("usage: WebService.exe [--port 8765] [--data DIR] [--uploads DIR] [--token-seconds N]")
-                        Return 2
-                    End If
+                    Console.Error.WriteLine("usage: WebService.exe [--port 8765] [--data DIR] [--uploads DIR] [--token-seconds N]")
+                    Return 2
             End Select
             i += 1
         End While
@@ -139,15 +135,15 @@ Module Program
 
         Select Case domain & apiPath
             Case "routeportal.example/api/token/"
-                If RequireMethod(context, "POST") Then Login(context, site)
+                Login(context, site)
             Case "routeportal.example/api/upload/files/"
-                If RequireMethod(context, "POST") Then Upload(context, site)
+                Upload(context, site)
             Case "fieldsync.example/api/profile/"
-                If RequireMethod(context, "GET") Then Profile(context, site)
+                Profile(context, site)
             Case "tickets.example/api/route/search/"
-                If RequireMethod(context, "GET") Then RouteSearch(context, site)
+                RouteSearch(context, site)
             Case "tickets.example/api/ticket/list/"
-                If RequireMethod(context, "GET") Then TicketList(context, site, ParseQuery(query))
+                TicketList(context, site, ParseQuery(query))
             Case Else
                 Answer(context, 404, "application/json", "{""detail"": ""Not found.""}")
         End Select
@@ -312,17 +308,9 @@ Module Program
             Return
         End If
         Dim fileType As String = typePart.Content.Trim()
-        If Not Regex.IsMatch(fileType, "^[A-Za-z0-9_-]+$") Then
-            Answer(context, 400, "application/json", "{""detail"": ""Unknown file_type.""}")
-            Return
-        End If
 
         ' The program sends its local path (.\Completed Tickets\Export_...csv): keep its last name.
-        Dim fileName As String = filePart.FileName.Substring(Math.Max(filePart.FileName.LastIndexOf("\"c), filePart.FileName.LastIndexOf("/"c)) + 1)
-        For Each c As Char In Path.GetInvalidFileNameChars()
-            fileName = fileName.Replace(c, "_"c)
-        Next
-        If fileName.Trim("."c) = "" Then fileName = "upload"
+        Dim fileName As String = filePart.FileName.Substring(filePart.FileName.LastIndexOf("\"c) + 1)
         Dim folder As String = Path.Combine(UploadFolder, site, fileType)
         Directory.CreateDirectory(folder)
         Dim stored As String = Path.Combine(folder, fileName)
@@ -401,13 +389,6 @@ Module Program
     End Function
 
     ' ---- helpers ----
-
-    Private Function RequireMethod(ByVal context As HttpListenerContext, ByVal method As String) As Boolean
-        If context.Request.HttpMethod = method Then Return True
-        context.Response.AddHeader("Allow", method)
-        Answer(context, 405, "application/json", "{""detail"": ""Method not allowed.""}")
-        Return False
-    End Function
 
     ''' <summary>Writes the answer (UTF-8, no byte order mark) and logs the request line with its status.</summary>
     Private Sub Answer(ByVal context As HttpListenerContext, ByVal status As Integer, ByVal contentType As String, ByVal text As String, Optional ByVal keepAlive As Boolean = True)

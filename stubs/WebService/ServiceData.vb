@@ -10,12 +10,6 @@ Public Class ServiceData
         m_folder = folder
     End Sub
 
-    Public ReadOnly Property Folder As String
-        Get
-            Return m_folder
-        End Get
-    End Property
-
     ''' <summary>The rows of one data file, each a column name -> value dictionary (names ignore case).</summary>
     Public Function ReadTable(ByVal fileName As String) As List(Of Dictionary(Of String, String))
         Dim rows As New List(Of Dictionary(Of String, String))
