@@ -135,6 +135,7 @@ Public Class RunningProgram
             Dim box As Form = Dialog()
             box.Invoke(New Action(Sub() box.Close()))
             WaitUntil(Function() Not box.Visible OrElse box.IsDisposed)
+            WaitUntil(Function() pending Is Nothing OrElse pending.IsCompleted OrElse Dialog() IsNot Nothing)
         Loop
         If Main IsNot Nothing AndAlso Not Main.IsDisposed Then
             Click(Main.FileExit)
