@@ -318,6 +318,7 @@ Public Class MainScreenTests
                      End Sub)
             app.Press(Control(Of Button)("btnSave"))
             app.Reply("Complete the ticket for 4 Ash St with the serial number?", "Yes")
+            RunningProgram.WaitUntil(Function() RunningProgram.Query("SELECT COUNT(*) FROM Transactions WHERE SystemID = 'S4'") = "1")
             Assert.Equal("COMPLETED|SN4455", RunningProgram.Query("SELECT DeliveryStatus, RFID FROM RouteData WHERE SystemID = 'S4'"))
             Assert.Equal("COMPLETED|SN4455|-Completed with serial number.", RunningProgram.Query("SELECT Status, RFID, BrokenComments FROM Transactions WHERE SystemID = 'S4'"))
             Tap(app, app.Main.picBoxUnsuccessful)

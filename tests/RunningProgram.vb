@@ -10,6 +10,8 @@ Imports System.Threading
 Public Class RunningProgram
     Implements IDisposable
 
+    ''' <summary>Forms left by the programs of earlier tests (their threads may be gone), passed over here.</summary>
+    Private Shared ReadOnly earlier As New HashSet(Of Form)
     Public Shared ReadOnly ExeFolder As String = Path.GetDirectoryName(GetType(frmMain).Assembly.Location)
     Public ReadOnly Folder As String
     Public Main As frmMain
@@ -47,8 +49,9 @@ Public Class RunningProgram
         Folder = FreshDatabase(seed)
         IO.File.WriteAllText(Path.Combine(Folder, "tags.txt"), tags)
         If BeforeStart IsNot Nothing Then BeforeStart(Folder) : BeforeStart = Nothing
+        earlier.UnionWith(Application.OpenForms.OfType(Of Form)())
         Dim idle As Boolean = False
-        Dim onIdle As EventHandler = Sub() idle = True
+        Dim onIdle As EventHandler = Sub() If Thread.CurrentThread Is ui Then idle = True
         ui = New Thread(Sub()
                             AddHandler Application.Idle, onIdle
                             frmMain.Main()
@@ -57,21 +60,21 @@ Public Class RunningProgram
         ui.SetApartmentState(ApartmentState.STA)
         ui.IsBackground = True
         ui.Start()
-        WaitUntil(Function() idle)
-        Main = Application.OpenForms.OfType(Of frmMain).FirstOrDefault()
+        WaitUntil(Function() idle AndAlso (Dialog() IsNot Nothing OrElse Application.OpenForms.OfType(Of frmMain).Any(Function(f) Not earlier.Contains(f))))
+        Main = Application.OpenForms.OfType(Of frmMain).FirstOrDefault(Function(f) Not earlier.Contains(f))
     End Sub
 
     Public Shared Sub WaitUntil(condition As Func(Of Boolean), Optional seconds As Integer = 20)
         Dim stopAt As Date = Date.Now.AddSeconds(seconds)
         Do Until condition()
-            If Date.Now > stopAt Then Throw New TimeoutException("The program did not get there in time.")
+            If Date.Now > stopAt Then Throw New TimeoutException("The program did not get there in time; on top: " & If(Dialog()?.Text, "nothing"))
             Thread.Sleep(50)
         Loop
     End Sub
 
     ''' <summary>The modal window on top (a message box or a form shown with ShowDialog), or Nothing.</summary>
     Public Shared Function Dialog() As Form
-        Return Application.OpenForms.OfType(Of Form)().LastOrDefault(Function(f) f.Visible AndAlso f.Modal)
+        Return Application.OpenForms.OfType(Of Form)().LastOrDefault(Function(f) f.Visible AndAlso f.Modal AndAlso Not earlier.Contains(f))
     End Function
 
     ''' <summary>Runs a user's action on the UI thread; returns when it has ended or waits on a dialog.</summary>
@@ -141,7 +144,8 @@ Public Class RunningProgram
             Click(Main.FileExit)
             If Dialog() IsNot Nothing Then Answer("OK")
         End If
-        ui.Join(10000)
+        ' A program that did not end would go on reading tags and writing into the next test's database.
+        If Not ui.Join(10000) Then ui.Abort()
     End Sub
 
     ''' <summary>Runs once on the next program's working folder before it starts (e.g. to put files there).</summary>
