@@ -40,10 +40,6 @@ Public Class DeviceTests
         RunningProgram.WaitUntil(Function() Not app.OnUi(Function() app.Main.tmrReadTags.Enabled))
     End Sub
 
-    Private Shared Sub Tap(app As RunningProgram, c As Control)
-        app.Act(Sub() GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(c, {EventArgs.Empty}))
-    End Sub
-
     Private Shared Sub SelectHouse(app As RunningProgram, house As String)
         app.Act(Sub()
                     Dim rows As DataTable = app.Main.dgRouteData.DataSource
@@ -109,7 +105,7 @@ Public Class DeviceTests
         Using app As New RunningProgram(Seed)
             SelectHouse(app, "12")
             Read(app, TagA)
-            Tap(app, app.Main.picBoxSubmit)
+            app.Tap(app.Main.picBoxSubmit)
             Assert.Equal("Ready for next scan.", Status(app))
             Assert.Equal("12|" & TagA & "|COMPLETED|DEL|||T12", RunningProgram.Query("SELECT Address, RFID, Status, ServiceType, Latitude, Longitude, CustomerTixID FROM Transactions"))
             Assert.Equal("COMPLETED", RunningProgram.Query("SELECT DeliveryStatus FROM RouteData WHERE House = '12'"))
@@ -123,14 +119,14 @@ Public Class DeviceTests
         Using app As New RunningProgram(Seed & other)
             SelectHouse(app, "20")
             Read(app, TagC)
-            Tap(app, app.Main.picBoxSubmit)
+            app.Tap(app.Main.picBoxSubmit)
             SelectHouse(app, "12")
             Read(app, TagC)
-            Tap(app, app.Main.picBoxSubmit)
+            app.Tap(app.Main.picBoxSubmit)
             app.Reply("Cart already delivered to: 20", "No")
             Assert.Equal("Cart Already Delivered!", Status(app))
             Read(app, TagC)
-            Tap(app, app.Main.picBoxSubmit)
+            app.Tap(app.Main.picBoxSubmit)
             app.Reply("assign it to 12 Ash St?", "Yes")
             Assert.Equal("Ready for next scan.", Status(app))
             Assert.Equal("12", RunningProgram.Query("SELECT Address FROM Transactions"))
@@ -145,12 +141,12 @@ Public Class DeviceTests
             ' REPAIR: recorded only when frmBrokenCart is submitted.
             SelectHouse(app, "16")
             Read(app, TagC)
-            Tap(app, app.Main.picBoxSubmit)
+            app.Tap(app.Main.picBoxSubmit)
             Dim broken As frmBrokenCart = RunningProgram.Dialog()
             app.Act(Sub() broken.btnCancel.PerformClick())
             Assert.Equal("0", RunningProgram.Query("SELECT COUNT(*) FROM Transactions"))
             Read(app, TagC)
-            Tap(app, app.Main.picBoxSubmit)
+            app.Tap(app.Main.picBoxSubmit)
             app.Act(Sub()
                         broken.lstDamage.SelectedItem = "Broken Wheel"
                         broken.btnSubmit.PerformClick()
@@ -160,17 +156,17 @@ Public Class DeviceTests
             ' REM: an unknown tag and a tag delivered elsewhere are recorded only after their warnings.
             SelectHouse(app, "14")
             Read(app, TagA)
-            Tap(app, app.Main.picBoxSubmit)
+            app.Tap(app.Main.picBoxSubmit)
             app.Reply("Cart not found on the transactions database", "No")
             Read(app, TagC)
-            Tap(app, app.Main.picBoxSubmit)
+            app.Tap(app.Main.picBoxSubmit)
             app.Reply("Warning: Cart found at: 16 Ash St", "Yes")
             Assert.Equal("14|REM|" & TagC, RunningProgram.Query("SELECT Address, ServiceType, RFID FROM Transactions WHERE Address = '14'"))
             ' Uploaded tickets are refused.
             app.Click(app.Main.OptionsDisplayUploadedTickets)
             SelectHouse(app, "18")
             Read(app, TagA)
-            Tap(app, app.Main.picBoxSubmit)
+            app.Tap(app.Main.picBoxSubmit)
             app.Reply("Error, cannot service uploaded tickets!", "OK")
             Assert.Equal("Address Already Uploaded!", Status(app))
             Assert.Equal("2", RunningProgram.Query("SELECT COUNT(*) FROM Transactions"))
@@ -219,7 +215,7 @@ Public Class DeviceTests
         Using app As New RunningProgram(Seed & known, TagA & vbLf & TagB & vbLf & TagC)
             app.Click(app.Main.OptionsScanInventory)
             Dim scan As frmScanInventory = RunningProgram.Dialog()
-            Tap(app, scan.PicBoxSettings)
+            app.Tap(scan.PicBoxSettings)
             app.Act(Sub() scan.cboReadDuration.SelectedItem = "1")
             Assert.Equal(1000, app.OnUi(Function() app.Main.tmrReadInventory.Interval))
             PressTrigger(app)
@@ -280,7 +276,7 @@ Public Class DeviceTests
                     End Sub)
             Assert.Equal(12, ReaderPower(app))
             For Each choice As String In {"Lock", "Unlock"}
-                Tap(app, writer.picLock)
+                app.Tap(writer.picLock)
                 app.Answer(choice)
                 RunningProgram.WaitUntil(Function() app.OnUi(Function() writer.txtStatus.Text) = "Manual " & choice & vbNewLine & "Successful.")
             Next
@@ -317,7 +313,7 @@ Public Class DeviceTests
             SelectHouse(app, "12")
             app.Click(app.Main.OptionsCamera)
             Assert.True(app.OnUi(Function() app.Main.PictureBox.Visible))
-            Tap(app, app.Main.PictureBox)
+            app.Tap(app.Main.PictureBox)
             Dim pictures As String = Path.Combine(app.Folder, "Completed Tickets", "Pictures")
             RunningProgram.WaitUntil(Function() Directory.Exists(pictures) AndAlso Directory.GetFiles(pictures).Length = 1)
             Assert.Matches("^12Ash St_\d{14}\.jpg$", Path.GetFileName(Directory.GetFiles(pictures)(0)))
@@ -335,7 +331,7 @@ Public Class DeviceTests
             For Each missing As ComboBox In {app.Main.cboType, app.Main.cboCartSize}
                 app.Click(app.Main.OptionsCamera)
                 app.Act(Sub() missing.SelectedIndex = -1)
-                Tap(app, app.Main.PictureBox)
+                app.Tap(app.Main.PictureBox)
                 app.Reply(If(missing Is app.Main.cboType, "Please select a cart type", "Please select a cart size."), "OK")
                 Assert.False(app.OnUi(Function() app.Main.PictureBox.Visible))
             Next

@@ -40,11 +40,6 @@ Public Class MainScreenTests
         app.Act(Sub() app.Main.dgRouteData.CurrentRowIndex = index)
     End Sub
 
-    ''' <summary>A tap on one of the main screen's picture buttons.</summary>
-    Private Shared Sub Tap(app As RunningProgram, button As PictureBox)
-        app.Act(Sub() GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(button, {EventArgs.Empty}))
-    End Sub
-
     ''' <summary>Runs code on the modal form on top, on its thread.</summary>
     Private Shared Sub OnDialog(action As Action)
         RunningProgram.Dialog().Invoke(action)
@@ -56,7 +51,7 @@ Public Class MainScreenTests
 
     ''' <summary>Marks the selected address unsuccessful with the reason, through frmUnsuccessful.</summary>
     Private Shared Sub Unsuccessful(app As RunningProgram, reason As String)
-        Tap(app, app.Main.picBoxUnsuccessful)
+        app.Tap(app.Main.picBoxUnsuccessful)
         OnDialog(Sub() Control(Of ComboBox)("cboUnsuccessfulReasons").SelectedItem = reason)
         app.Press(Control(Of Button)("btnSave"))
     End Sub
@@ -148,13 +143,13 @@ Public Class MainScreenTests
             Street(app, "Ash St")
             app.Click(app.Main.OptionsIncludeDeliveredAddresses)
             Row(app, 2)
-            Tap(app, app.Main.picBoxInquiry)
+            app.Tap(app.Main.picBoxInquiry)
             app.Reply("Delivery Status: Completed!" & vbCrLf & "RFID: " & Tag8 & vbCrLf & "Date/Time: ", "OK")
             Row(app, 0)
-            Tap(app, app.Main.picBoxInquiry)
+            app.Tap(app.Main.picBoxInquiry)
             app.Reply("Delivery Status: Not Delivered!", "OK")
             RunningProgram.Query("DELETE FROM RouteData WHERE House = '4'")
-            Tap(app, app.Main.picBoxInquiry)
+            app.Tap(app.Main.picBoxInquiry)
             app.Reply("Not found!", "OK")
             Assert.Equal("", RunningProgram.ErrorLog())
         End Using
@@ -177,14 +172,14 @@ Public Class MainScreenTests
     Public Sub CommentsGoWithTheNextTransactionOrToACompletedOne()
         Using app As New RunningProgram(Seed)
             Street(app, "Ash St")
-            Tap(app, app.Main.picBoxComments)
+            app.Tap(app.Main.picBoxComments)
             OnDialog(Sub() Control(Of TextBox)("txtComments").Text = "Gate locked")
             app.Press(Control(Of Button)("btnClose"))
             Unsuccessful(app, "Owner Refused")
             Assert.Equal("Gate locked", RunningProgram.Query("SELECT BrokenComments FROM Transactions WHERE SystemID = 'S4'"))
             app.Click(app.Main.OptionsIncludeDeliveredAddresses)
             Row(app, 2)
-            Tap(app, app.Main.picBoxComments)
+            app.Tap(app.Main.picBoxComments)
             OnDialog(Sub() Control(Of TextBox)("txtComments").Text = "By the garage")
             app.Press(Control(Of Button)("btnClose"))
             Assert.Equal("By the garage", RunningProgram.Query("SELECT BrokenComments FROM Transactions WHERE SystemID = 'S8'"))
@@ -296,11 +291,11 @@ Public Class MainScreenTests
             Street(app, "Ash St")
             app.Click(app.Main.OptionsIncludeDeliveredAddresses)
             Row(app, 3)
-            Tap(app, app.Main.picBoxUnsuccessful)
+            app.Tap(app.Main.picBoxUnsuccessful)
             app.Reply("Error, cannot service uploaded tickets!", "OK")
             Assert.Equal("Address Already Uploaded!", app.OnUi(Function() app.Main.StatusBar.Text))
             Row(app, 2)
-            Tap(app, app.Main.picBoxUnsuccessful)
+            app.Tap(app.Main.picBoxUnsuccessful)
             app.Reply("Address already serviced.", "OK")
             Assert.Equal("Address Already Serviced!", app.OnUi(Function() app.Main.StatusBar.Text))
             Assert.Equal("1", RunningProgram.Query("SELECT COUNT(*) FROM Transactions"))
@@ -311,7 +306,7 @@ Public Class MainScreenTests
     Public Sub UnsuccessfulWithASerialCompletesAndWithoutAReasonCancels()
         Using app As New RunningProgram(Seed)
             Street(app, "Ash St")
-            Tap(app, app.Main.picBoxUnsuccessful)
+            app.Tap(app.Main.picBoxUnsuccessful)
             OnDialog(Sub()
                          Control(Of ComboBox)("cboUnsuccessfulReasons").SelectedItem = "No RFID Tag"
                          Control(Of TextBox)("txtSerialNumber").Text = "SN4455"
@@ -321,7 +316,7 @@ Public Class MainScreenTests
             RunningProgram.WaitUntil(Function() RunningProgram.Query("SELECT COUNT(*) FROM Transactions WHERE SystemID = 'S4'") = "1")
             Assert.Equal("COMPLETED|SN4455", RunningProgram.Query("SELECT DeliveryStatus, RFID FROM RouteData WHERE SystemID = 'S4'"))
             Assert.Equal("COMPLETED|SN4455|-Completed with serial number.", RunningProgram.Query("SELECT Status, RFID, BrokenComments FROM Transactions WHERE SystemID = 'S4'"))
-            Tap(app, app.Main.picBoxUnsuccessful)
+            app.Tap(app.Main.picBoxUnsuccessful)
             app.Press(Control(Of Button)("btnCancel"))
             Assert.Equal("Unsuccessful Canceled", app.OnUi(Function() app.Main.StatusBar.Text))
             Assert.Equal("OPEN", RunningProgram.Query("SELECT DeliveryStatus FROM RouteData WHERE SystemID = 'S7'"))

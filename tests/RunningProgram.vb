@@ -89,6 +89,11 @@ Public Class RunningProgram
         Act(Sub() item.PerformClick())
     End Sub
 
+    ''' <summary>A tap on a control that has no PerformClick, such as the main screen's picture buttons.</summary>
+    Public Sub Tap(target As Control)
+        Act(Sub() GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(target, {EventArgs.Empty}))
+    End Sub
+
     ''' <summary>Runs code on the UI thread and returns its value.</summary>
     Public Function OnUi(Of T)(f As Func(Of T)) As T
         Return DirectCast(Main.Invoke(f), T)
