@@ -78,7 +78,7 @@ Partial Public Class frmMain
 
     Public strSelectedSystemID As String
 
-    Public strSelectedDeliveryStatus, strSelectedStreet, strUnsuccessfulSerialNumber As String
+    Public strSelectedDeliveryStatus, strSelectedStreet As String, strUnsuccessfulSerialNumber As String = ""
 
     Public bRepairFormCompleted, bPasswordAccepted, bCompleteWNoRFID As Boolean
 
@@ -484,6 +484,7 @@ Partial Public Class frmMain
         frmBrokenCart.txtComments.Text = ""
         frmBrokenCart.lstDamage.SelectedIndex = 0
         strComments = ""
+        strBrokenPart = ""
         Application.DoEvents()
 
         'Update ticket as delivered in database, skip if in audit mode

@@ -178,7 +178,8 @@ Partial Public Class frmMain
                         GridCell.RowNumber = maximum - 1
                     End If
                 End If
-                dgRouteData.CurrentCell = GridCell
+                ' A grid left with no rows has no cell to make current.
+                If dgRouteData.BindingContext(dgRouteData.DataSource).Count > 0 Then dgRouteData.CurrentCell = GridCell
             Else
                 ' Without a scan, an empty grid is left alone. An out-of-range bookmark resets to
                 ' the first row rather than the last.

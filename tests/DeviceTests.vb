@@ -28,7 +28,7 @@ Public Class DeviceTests
     End Sub
 
     ''' <summary>Trigger on the main screen; returns when the read has ended or a message is up.</summary>
-    Private Shared Sub Read(app As RunningProgram, ParamArray tags As String())
+    Friend Shared Sub Read(app As RunningProgram, ParamArray tags As String())
         IO.File.WriteAllLines(Path.Combine(app.Folder, "tags.txt"), tags)
         PressTrigger(app)
         RunningProgram.WaitUntil(Function() RunningProgram.Dialog() IsNot Nothing OrElse Not app.OnUi(Function() app.Main.tmrReadTags.Enabled))
@@ -40,7 +40,7 @@ Public Class DeviceTests
         RunningProgram.WaitUntil(Function() Not app.OnUi(Function() app.Main.tmrReadTags.Enabled))
     End Sub
 
-    Private Shared Sub SelectHouse(app As RunningProgram, house As String)
+    Friend Shared Sub SelectHouse(app As RunningProgram, house As String)
         app.Act(Sub()
                     Dim rows As DataTable = app.Main.dgRouteData.DataSource
                     app.Main.dgRouteData.CurrentRowIndex = rows.Rows.IndexOf(rows.Select("House = '" & house & "'")(0))

@@ -50,7 +50,7 @@ Public Class MainScreenTests
     End Function
 
     ''' <summary>Marks the selected address unsuccessful with the reason, through frmUnsuccessful.</summary>
-    Private Shared Sub Unsuccessful(app As RunningProgram, reason As String)
+    Friend Shared Sub Unsuccessful(app As RunningProgram, reason As String)
         app.Tap(app.Main.picBoxUnsuccessful)
         OnDialog(Sub() Control(Of ComboBox)("cboUnsuccessfulReasons").SelectedItem = reason)
         app.Press(Control(Of Button)("btnSave"))
@@ -188,7 +188,7 @@ Public Class MainScreenTests
     End Sub
 
     <Fact>
-    Public Sub CartServiceDamageGoesWithTheNextTransaction()
+    Public Sub CartServiceDamageGoesWithTheNextTransactionOnly()
         Using app As New RunningProgram(Seed)
             Street(app, "Ash St")
             app.Click(app.Main.OptionsCartService)
@@ -197,8 +197,32 @@ Public Class MainScreenTests
                          Control(Of TextBox)("txtComments").Text = "Wheel off"
                      End Sub)
             app.Press(Control(Of Button)("btnSubmit"))
-            Unsuccessful(app, "Cart Not Out")
-            Assert.Equal("Wheel(s)|Wheel off", RunningProgram.Query("SELECT BrokenComponent, BrokenComments FROM Transactions WHERE SystemID = 'S4'"))
+            DeviceTests.Read(app, "E20000000000000000000004")
+            app.Tap(app.Main.picBoxSubmit)
+            DeviceTests.SelectHouse(app, "7")
+            DeviceTests.Read(app, "E20000000000000000000007")
+            app.Tap(app.Main.picBoxSubmit)
+            Assert.Equal("4|Wheel(s)|Wheel off" & vbLf & "7||", RunningProgram.Query("SELECT Address, BrokenComponent, BrokenComments FROM Transactions WHERE Address IN ('4', '7') ORDER BY Address"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CompletingTheLastOpenTicketsLeavesTheGridSelectable()
+        Dim route As String =
+            "INSERT INTO RouteData (Street, House, DeliveryStatus, SystemID, RFID, Suffix, ServiceType, CartSize, CartType, CustomerTixID) VALUES " &
+            "('Ash St','4','OPEN','S4','','','DEL','96','Trash',''),('Oak St','2','OPEN','O2','','','DEL','96','Trash',''),('Oak St','6','OPEN','O6','','','DEL','96','Trash','');" &
+            "INSERT INTO Streets VALUES ('Ash St','A',1,1),('Oak St','O',1,0);"
+        Using app As New RunningProgram(route)
+            For Each house As String In {"4", "2", "6"}
+                Assert.Equal(house, app.Main.strSelectedHouse)
+                Unsuccessful(app, "Vacant Lot")
+            Next
+            Assert.Null(RunningProgram.Dialog())
+            Assert.Equal("", RunningProgram.ErrorLog())
+            app.Click(app.Main.OptionsIncludeDeliveredAddresses)
+            Street(app, "Oak St")
+            Row(app, 1)
+            Assert.Equal("6", app.Main.strSelectedHouse)
         End Using
     End Sub
 

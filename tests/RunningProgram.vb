@@ -16,7 +16,10 @@ Public Class RunningProgram
     Public ReadOnly Folder As String
     Public Main As frmMain
     Private ReadOnly ui As Thread
-    Private pending As IAsyncResult
+    ''' <summary>Actions begun on the UI thread that wait on a dialog, each with the dialog it waits on.</summary>
+    Private ReadOnly waiting As New List(Of KeyValuePair(Of IAsyncResult, Form))
+    ''' <summary>Set when the UI thread's message loop has run dry.</summary>
+    Private idle As Boolean
 
     ''' <summary>A fresh database and working folder; seed runs on the database before the program starts.</summary>
     Public Shared Function FreshDatabase(Optional seed As String = "") As String
@@ -50,7 +53,6 @@ Public Class RunningProgram
         IO.File.WriteAllText(Path.Combine(Folder, "tags.txt"), tags)
         If BeforeStart IsNot Nothing Then BeforeStart(Folder) : BeforeStart = Nothing
         earlier.UnionWith(Application.OpenForms.OfType(Of Form)())
-        Dim idle As Boolean = False
         Dim onIdle As EventHandler = Sub() If Thread.CurrentThread Is ui Then idle = True
         ui = New Thread(Sub()
                             AddHandler Application.Idle, onIdle
@@ -79,10 +81,51 @@ Public Class RunningProgram
 
     ''' <summary>Runs a user's action on the UI thread; returns when it has ended or waits on a dialog.</summary>
     Public Sub Act(action As Action)
-        Dim before As Form = Dialog()
-        pending = Main.BeginInvoke(action)
-        WaitUntil(Function() pending.IsCompleted OrElse (Dialog() IsNot Nothing AndAlso Dialog() IsNot before))
-        If pending.IsCompleted Then Main.EndInvoke(pending)
+        Ended(Main.BeginInvoke(action), Main, Dialog())
+    End Sub
+
+    ''' <summary>
+    ''' Waits until the action has ended or waits on a dialog it opened (one on top that is not before and
+    ''' that no other action waits on), notes that dialog, then settles.
+    ''' </summary>
+    Private Sub Ended(started As IAsyncResult, target As Control, before As Form)
+        Dim opened As Form = Nothing
+        WaitUntil(Function()
+                      If started.IsCompleted Then Return True
+                      opened = Dialog()
+                      If opened Is before OrElse waiting.Any(Function(w) w.Value Is opened) Then opened = Nothing
+                      Return opened IsNot Nothing
+                  End Function)
+        If started.IsCompleted Then
+            target.EndInvoke(started)
+        Else
+            ' A dialog may show before its Load has run: wait until its loop has nothing left to do.
+            waiting.Add(New KeyValuePair(Of IAsyncResult, Form)(started, opened))
+            idle = False
+            opened.BeginInvoke(New Action(Sub() idle = False))
+            WaitUntil(Function() idle)
+        End If
+        Settle()
+    End Sub
+
+    ''' <summary>
+    ''' Waits until each action that waited on a dialog has ended, still waits on that open dialog,
+    ''' or waits on the dialog its code opened next: the code after a closed dialog has run. A closing
+    ''' dialog stops being modal before it hides.
+    ''' </summary>
+    Private Sub Settle()
+        WaitUntil(Function()
+                      Dim top As Form = Dialog()
+                      For i As Integer = waiting.Count - 1 To 0 Step -1
+                          If waiting(i).Key.IsCompleted Then
+                              waiting.RemoveAt(i)
+                          ElseIf Not (waiting(i).Value.Visible AndAlso waiting(i).Value.Modal) Then
+                              If top Is Nothing OrElse waiting.Any(Function(w) w.Value Is top) Then Return False
+                              waiting(i) = New KeyValuePair(Of IAsyncResult, Form)(waiting(i).Key, top)
+                          End If
+                      Next
+                      Return True
+                  End Function)
     End Sub
 
     Public Sub Click(item As MenuItem)
@@ -113,7 +156,7 @@ Public Class RunningProgram
         Dim target As Button = FindControls(Of Button)(box).First(Function(b) b.Text.Replace("&", "") = button)
         box.BeginInvoke(New Action(Sub() target.PerformClick()))
         WaitUntil(Function() Not box.Visible OrElse box.IsDisposed)
-        WaitUntil(Function() (pending IsNot Nothing AndAlso pending.IsCompleted) OrElse Dialog() IsNot Nothing)
+        Settle()
     End Sub
 
     ''' <summary>Checks the message box's text, then clicks the button.</summary>
@@ -143,7 +186,7 @@ Public Class RunningProgram
             Dim box As Form = Dialog()
             box.Invoke(New Action(Sub() box.Close()))
             WaitUntil(Function() Not box.Visible OrElse box.IsDisposed)
-            WaitUntil(Function() pending Is Nothing OrElse pending.IsCompleted OrElse Dialog() IsNot Nothing)
+            Settle()
         Loop
         If Main IsNot Nothing AndAlso Not Main.IsDisposed Then
             Click(Main.FileExit)
@@ -159,11 +202,6 @@ Public Class RunningProgram
     ''' <summary>Clicks a button of one of the program's forms; returns when the click and what follows it have ended or wait on a dialog.</summary>
     Public Sub Press(button As Button)
         Dim form As Form = button.FindForm()
-        Dim done As IAsyncResult = form.BeginInvoke(New Action(Sub() button.PerformClick()))
-        WaitUntil(Function() done.IsCompleted OrElse Dialog() IsNot form)
-        If done.IsCompleted Then form.EndInvoke(done)
-        WaitUntil(Function() (pending Is Nothing OrElse pending.IsCompleted) OrElse Dialog() IsNot Nothing)
-        Thread.Sleep(100)
-        OnUi(Function() True)
+        Ended(form.BeginInvoke(New Action(Sub() button.PerformClick())), form, form)
     End Sub
 End Class

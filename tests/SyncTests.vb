@@ -18,7 +18,10 @@ Public Class WebServiceFixture
         Dim port As String = New Uri(Configuration.ConfigurationManager.AppSettings("ServerAddress")).Port
         service = Process.Start(New ProcessStartInfo("mono", $"""{exe}"" --port {port} --uploads ""{Uploads}""") With {.UseShellExecute = False, .RedirectStandardOutput = True})
         Assert.Contains("listens", service.StandardOutput.ReadLine())
-        service.StandardOutput.BaseStream.CopyToAsync(Stream.Null) ' its request log
+        ' Its request log is read on a thread of its own: an async copy of a pipe holds a pool thread,
+        ' and the program's web requests need the pool's threads.
+        Dim log As New Threading.Thread(Sub() service.StandardOutput.BaseStream.CopyTo(Stream.Null)) With {.IsBackground = True}
+        log.Start()
     End Sub
 
     Public Sub [Stop]() Implements IDisposable.Dispose
@@ -133,11 +136,21 @@ Public Class SyncTests
             app.Act(Sub() filter.btnPnlDownload.PerformClick())
             Assert.Equal("Import Complete! 14 Tickets", app.OnUi(Function() sync.txtStatus.Text))
             Assert.Equal("14|4", RunningProgram.Query("SELECT COUNT(*)||'|'||SUM(DeliveryStatus = 'COMPLETED') FROM RouteData"))
-            Assert.Equal("Oak St|16|2B|DELIVERY|32|Organics|OPEN", RunningProgram.Query("SELECT Street||'|'||House||'|'||Suffix||'|'||ServiceType||'|'||CartSize||'|'||CartType||'|'||DeliveryStatus FROM RouteData WHERE SystemID = '100007'"))
+            Assert.Equal("Oak St|16|2B|DEL|32|Organics|OPEN", RunningProgram.Query("SELECT Street||'|'||House||'|'||Suffix||'|'||ServiceType||'|'||CartSize||'|'||CartType||'|'||DeliveryStatus FROM RouteData WHERE SystemID = '100007'"))
             Dim streets As String() = {"Cedar Ln", "Maple Ave", "Oak St", "Pine Rd"}
             Assert.Equal(String.Join(vbLf, streets), RunningProgram.Query("SELECT StreetName FROM Streets ORDER BY StreetName"))
             app.Act(Sub() sync.btnClose.PerformClick())
             Assert.Equal(streets, app.OnUi(Function() app.Main.cboStreet.Items.Cast(Of Object).Select(Function(i) app.Main.cboStreet.GetItemText(i)).ToArray()))
+            ' A delivery and a removal of the downloaded tickets, read and submitted on the main screen.
+            app.Act(Sub() app.Main.cboStreet.Text = "Oak St")
+            DeviceTests.SelectHouse(app, "12")
+            DeviceTests.Read(app, "E28011602000000000000A12")
+            app.Tap(app.Main.picBoxSubmit)
+            DeviceTests.SelectHouse(app, "18")
+            DeviceTests.Read(app, "E28011602000000000000A18")
+            app.Tap(app.Main.picBoxSubmit)
+            app.Reply("Cart not found on the transactions database", "Yes")
+            Assert.Equal("12|DEL|COMPLETED" & vbLf & "18|REM|COMPLETED", RunningProgram.Query("SELECT Address, ServiceType, Status FROM Transactions ORDER BY Address"))
         End Using
     End Sub
 
@@ -169,8 +182,8 @@ Public Class SyncTests
 
     Private Const Transactions As String =
         "INSERT INTO Transactions (Street, Address, ContainerSize, AddressType, RFID, Latitude, Longitude, BrokenComponent, BrokenComments, Status, ServiceType, SystemID, DateTime, UserName, Suffix, RouteID, CustomerTixID) VALUES " &
-        "('Maple Ave','101','96','Trash','E28011602000000000000A01','','','','','COMPLETED','DELIVERY','100001','2026-12-01 09:30:00','driver1','',1,'')," &
-        "('Oak St','12','96','Recycle','E28011602000000000000A05','','','','','COMPLETED','DELIVERY','100005','2026-12-01 09:45:00','driver1','',5,'');"
+        "('Maple Ave','101','96','Trash','E28011602000000000000A01','','','','','COMPLETED','DEL','100001','2026-12-01 09:30:00','driver1','',1,'')," &
+        "('Oak St','12','96','Recycle','E28011602000000000000A05','','','','','COMPLETED','DEL','100005','2026-12-01 09:45:00','driver1','',5,'');"
 
     <Fact>
     Public Sub UploadCompletedTicketsStoresThemAndDeletesTheTransactions()
@@ -179,7 +192,7 @@ Public Class SyncTests
             app.Act(Sub() sync.btnUpload.PerformClick())
             Assert.Equal("Upload Complete!", app.OnUi(Function() sync.txtStatus.Text))
             Dim stored As String() = IO.File.ReadAllLines(Directory.GetFiles(Path.Combine(service.Uploads, "northfield", "Tickets")).Single())
-            Assert.Equal("100005,Oak St,12,,DELIVERY,E28011602000000000000A05,96,Recycle,COMPLETED,12/01/2026 09:45:00,driver1,,,,", stored.Last())
+            Assert.Equal("100005,Oak St,12,,DEL,E28011602000000000000A05,96,Recycle,COMPLETED,12/01/2026 09:45:00,driver1,,,,", stored.Last())
             Assert.Equal(3, stored.Length)
             Assert.Equal("0", RunningProgram.Query("SELECT COUNT(*) FROM Transactions"))
             ' a refused upload (the password changed since the log-in) keeps them
