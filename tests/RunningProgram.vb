@@ -13,6 +13,13 @@ Public Class RunningProgram
     ''' <summary>Forms left by the programs of earlier tests (their threads may be gone), passed over here.</summary>
     Private Shared ReadOnly earlier As New HashSet(Of Form)
     Public Shared ReadOnly ExeFolder As String = Path.GetDirectoryName(GetType(frmMain).Assembly.Location)
+
+    Shared Sub New()
+        ' The read beep goes to the sound stand-in (stubs/asound.conf) unless the command line set one.
+        If Environment.GetEnvironmentVariable("ALSA_CONFIG_PATH") Is Nothing Then
+            Environment.SetEnvironmentVariable("ALSA_CONFIG_PATH", Path.GetFullPath(Path.Combine(ExeFolder, "../../../../stubs/asound.conf")))
+        End If
+    End Sub
     Public ReadOnly Folder As String
     Public Main As frmMain
     Private ReadOnly ui As Thread
