@@ -18,10 +18,7 @@ Public Class WebServiceFixture
         Dim port As String = New Uri(Configuration.ConfigurationManager.AppSettings("ServerAddress")).Port
         service = Process.Start(New ProcessStartInfo("mono", $"""{exe}"" --port {port} --uploads ""{Uploads}""") With {.UseShellExecute = False, .RedirectStandardOutput = True})
         Assert.Contains("listens", service.StandardOutput.ReadLine())
-        ' Its request log is read on a thread of its own: an async copy of a pipe holds a pool thread,
-        ' and the program's web requests need the pool's threads.
-        Dim log As New Threading.Thread(Sub() service.StandardOutput.BaseStream.CopyTo(Stream.Null)) With {.IsBackground = True}
-        log.Start()
+        service.StandardOutput.BaseStream.CopyToAsync(Stream.Null) ' its request log
     End Sub
 
     Public Sub [Stop]() Implements IDisposable.Dispose
