@@ -21,6 +21,7 @@ Partial Public Class Database
         ' This first command object is what Finally disposes if CreateCommand throws, so sqlcmd is
         ' never Nothing there.
         Dim sqlcmd As New SqlCeCommand
+        Dim rs As SqlCeResultSet = Nothing
         Dim transactions As New TransactionsInformation
         Try
             sqlcmd = sqlCon.CreateCommand
@@ -38,7 +39,7 @@ Partial Public Class Database
             addressParam.DbType = DbType.String
             addressParam.Value = address
             sqlcmd.Parameters.Add(addressParam)
-            Dim rs As SqlCeResultSet = sqlcmd.ExecuteResultSet(ResultSetOptions.None)
+            rs = sqlcmd.ExecuteResultSet(ResultSetOptions.None)
             Dim i As Integer = 0
             While rs.Read()
                 ' All the arrays share index i for one row. GetString throws on a NULL column,
@@ -79,6 +80,7 @@ Partial Public Class Database
             Dim error_log As New ErrorLogger
             error_log.save_error("QueryByAddressTransactions Exception: " & vbCrLf & ex.Message)
         Finally
+            If rs IsNot Nothing Then rs.Dispose()
             sqlcmd.Dispose()
             sqlcmd = Nothing
         End Try
@@ -100,7 +102,7 @@ Partial Public Class Database
     Public Function QueryAllTransactions() As DataTable
 
         Dim sqlcmd As New SqlCeCommand
-        Dim rs As SqlCeResultSet
+        Dim rs As SqlCeResultSet = Nothing
         ' The table is created before the Try, so a failed query still returns an empty table with
         ' its columns.
         Dim dt As DataTable = CreateTransactionsDataTable()
@@ -145,6 +147,7 @@ Partial Public Class Database
             Dim error_log As New ErrorLogger
             error_log.save_error("QueryAllTransactions Exception: " & vbCrLf & ex.Message)
         Finally
+            If rs IsNot Nothing Then rs.Dispose()
             sqlcmd.Dispose()
             sqlcmd = Nothing
         End Try
@@ -166,7 +169,7 @@ Partial Public Class Database
     Public Function QueryHistoryTransactions(ByVal filter As String) As DataTable
 
         Dim sqlcmd As New SqlCeCommand
-        Dim rs As SqlCeResultSet
+        Dim rs As SqlCeResultSet = Nothing
         Dim dt As DataTable = CreateTransactionsHistoryDataTable()
 
         'If filter is "ALL" or " blank, then get all values.
@@ -220,6 +223,7 @@ Partial Public Class Database
             Dim error_log As New ErrorLogger
             error_log.save_error("QueryHistoryTransactions Exception: " & vbCrLf & ex.Message)
         Finally
+            If rs IsNot Nothing Then rs.Dispose()
             sqlcmd.Dispose()
             sqlcmd = Nothing
         End Try
@@ -242,7 +246,7 @@ Partial Public Class Database
     Public Function QueryCountCompletedTransactions() As Integer
 
         Dim sqlcmd As New SqlCeCommand
-        Dim rs As SqlCeResultSet
+        Dim rs As SqlCeResultSet = Nothing
         Dim count As Integer = 0
 
         Try
@@ -271,6 +275,7 @@ Partial Public Class Database
             error_log.save_error("QueryCountCompletedTransactions Exception: " & vbCrLf & ex.Message)
             count = 0
         Finally
+            If rs IsNot Nothing Then rs.Dispose()
             sqlcmd.Dispose()
             sqlcmd = Nothing
         End Try
@@ -290,7 +295,7 @@ Partial Public Class Database
     Public Function QueryCountUnsuccessfulTransactions() As Integer
 
         Dim sqlcmd As New SqlCeCommand
-        Dim rs As SqlCeResultSet
+        Dim rs As SqlCeResultSet = Nothing
         Dim count As Integer = 0
 
         Try
@@ -319,6 +324,7 @@ Partial Public Class Database
             error_log.save_error("QueryCountUnsuccessfulTransactions Exception: " & vbCrLf & ex.Message)
             count = 0
         Finally
+            If rs IsNot Nothing Then rs.Dispose()
             sqlcmd.Dispose()
             sqlcmd = Nothing
         End Try
@@ -341,6 +347,7 @@ Partial Public Class Database
     Public Function QueryByRFIDTransactions(ByVal rfid As String) As TransactionsInformation
 
         Dim sqlcmd As New SqlCeCommand
+        Dim rs As SqlCeResultSet = Nothing
         Dim transactions As New TransactionsInformation
         Try
             sqlcmd = sqlCon.CreateCommand
@@ -353,7 +360,7 @@ Partial Public Class Database
             rfidParam.DbType = DbType.String
             rfidParam.Value = rfid
             sqlcmd.Parameters.Add(rfidParam)
-            Dim rs As SqlCeResultSet = sqlcmd.ExecuteResultSet(ResultSetOptions.None)
+            rs = sqlcmd.ExecuteResultSet(ResultSetOptions.None)
             Dim i As Integer = 0
             While rs.Read()
                 transactions.Address(i) = rs.GetString(0)
@@ -387,6 +394,7 @@ Partial Public Class Database
             Dim error_log As New ErrorLogger
             error_log.save_error("QueryByRFIDTransactions Exception: " & vbCrLf & ex.Message)
         Finally
+            If rs IsNot Nothing Then rs.Dispose()
             sqlcmd.Dispose()
             sqlcmd = Nothing
         End Try
@@ -543,13 +551,14 @@ Partial Public Class Database
     Public Function QuerySettings() As SettingsInformation
 
         Dim sqlcmd As New SqlCeCommand
+        Dim rs As SqlCeResultSet = Nothing
         Dim settings As New SettingsInformation
         Try
             sqlcmd = sqlCon.CreateCommand
             sqlcmd.CommandTimeout = 0
             sqlcmd.CommandText = "SELECT RFIDPower, GPSEnable, CartSizes, ServiceTypes, ReasonCodes, HouseColWidth, UnitColWidth, CartSizeColWidth, CartTypeColWidth, ServiceTypeColWidth, DeliveryStatusColWidth, RFIDColWidth, SystemIDColWidth, RouteIDColWidth, FieldSite, DisableCartSizeType, DisableAddService, EnableServiceCenter, MotorollaCOMPort, InventoryStatus,InventoryLocations FROM Settings"
             sqlcmd.CommandType = CommandType.Text
-            Dim rs As SqlCeResultSet = sqlcmd.ExecuteResultSet(ResultSetOptions.None)
+            rs = sqlcmd.ExecuteResultSet(ResultSetOptions.None)
             ' Only the first Settings row is read. With no row, the object keeps its default
             ' values.
             If rs.Read Then
@@ -569,6 +578,8 @@ Partial Public Class Database
                 settings.RFIDColWidth = rs.GetInt32(11)
                 settings.SystemIDColWidth = rs.GetInt32(12)
                 settings.RouteIDColWidth = rs.GetInt32(13)
+                ' FieldSite is NULL until a sync stores one; it reads as empty, as in QuerySyncSettings.
+                settings.FieldSite = If(rs.IsDBNull(14), "", rs.GetString(14))
                 ' Reads are by position in the SELECT list. Adding or moving a column there shifts
                 ' which field each later ordinal takes.
                 settings.CartSizeTypeDisable = rs.GetBoolean(15)
@@ -588,6 +599,7 @@ Partial Public Class Database
             Dim error_log As New ErrorLogger
             error_log.save_error("QuerySettings Exception: " & vbCrLf & ex.Message)
         Finally
+            If rs IsNot Nothing Then rs.Dispose()
             sqlcmd.Dispose()
             sqlcmd = Nothing
         End Try

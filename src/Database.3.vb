@@ -10,6 +10,7 @@ Partial Public Class Database
         ' SettingsInformation, whether the read succeeded or not. If the table is empty, the
         ' fields keep whatever values the object was built with.
         Dim sqlCom2 As New SqlCeCommand() 'We will be getting results from SQL DB
+        Dim rs As SqlCeResultSet = Nothing
         Dim settings As New SettingsInformation()
 
         Try
@@ -22,7 +23,7 @@ Partial Public Class Database
             sqlCom2.CommandType = CommandType.Text
 
             'Request List objects
-            Dim rs As SqlCeResultSet = sqlCom2.ExecuteResultSet(ResultSetOptions.None)
+            rs = sqlCom2.ExecuteResultSet(ResultSetOptions.None)
 
             ' Only the first row is used and any further rows are ignored. The update methods
             ' below write every row, so normally all rows agree.
@@ -61,6 +62,7 @@ Partial Public Class Database
             Dim errorHandler As ErrorLogger = New ErrorLogger()
             errorHandler.save_error("QuerySyncSettings Exception: " & vbNewLine & exc.Message)
         Finally
+            If rs IsNot Nothing Then rs.Dispose()
             sqlCom2.Dispose()
             sqlCom2 = Nothing
         End Try

@@ -144,7 +144,7 @@ Partial Public Class Database
     ''' <remarks>Does not associate with the Zone, thus will be disgarded from active zone/street dropdown when switching zones</remarks>
     Public Function QueryDistinctStreetsFromRouteDataAndStreets() As List(Of String)
         Dim dbCommand As SqlCeCommand = New SqlCeCommand()
-        Dim resultSet As SqlCeResultSet
+        Dim resultSet As SqlCeResultSet = Nothing
         Dim searchList As New List(Of String)
         Dim strPrevVal As String = ""
 
@@ -179,6 +179,7 @@ Partial Public Class Database
             Dim errlogger As New ErrorLogger
             errlogger.save_error("QueryDistinctStreetsFromRouteDataAndStreets Exception: " & vbNewLine & ex.Message)
         Finally
+            If resultSet IsNot Nothing Then resultSet.Dispose()
             dbCommand.Dispose()
             dbCommand = Nothing
         End Try
@@ -195,7 +196,7 @@ Partial Public Class Database
     ''' <remarks>Designed to prevent duplicates, however should not occur due to the primary key on the db table. Used in clean up/testing causes.</remarks>
     Public Function QueryDuplicateStreetNames() As List(Of String)
         Dim dbCommand As SqlCeCommand = New SqlCeCommand()
-        Dim resultSet As SqlCeResultSet
+        Dim resultSet As SqlCeResultSet = Nothing
         Dim duplicates As New List(Of String)
 
         Try
@@ -220,6 +221,7 @@ Partial Public Class Database
             Dim errlogger As New ErrorLogger
             errlogger.save_error("QueryDuplicateStreetNames Exception: " & vbNewLine & ex.Message)
         Finally
+            If resultSet IsNot Nothing Then resultSet.Dispose()
             dbCommand.Dispose()
             dbCommand = Nothing
         End Try
@@ -393,6 +395,7 @@ Partial Public Class Database
                 dbCOmmand.ExecuteNonQuery()
 
                 sqlStreet = Nothing
+                dbCOmmand.Dispose()
             Next
             boolSuccess = True
         Catch sqlEx As SqlCeException
@@ -452,7 +455,7 @@ Partial Public Class Database
     ''' <remarks>Does not interfact with Zone table</remarks>
     Public Function QueryDistinctStreetsStreets() As DataTable
         Dim dbCommand As SqlCeCommand = New SqlCeCommand()
-        Dim resultSet As SqlCeResultSet
+        Dim resultSet As SqlCeResultSet = Nothing
         Dim dtLocal As DataTable = CreateStreetDataTable()
         Dim dtrowLocal As DataRow
 
@@ -480,6 +483,7 @@ Partial Public Class Database
             Dim errlogger As New ErrorLogger
             errlogger.save_error("QueryDistinctStreetsStreets Exception: " & vbNewLine & ex.Message)
         Finally
+            If resultSet IsNot Nothing Then resultSet.Dispose()
             dbCommand.Dispose()
             dbCommand = Nothing
         End Try
@@ -496,7 +500,7 @@ Partial Public Class Database
     ''' <returns>Datatable. 1 column "Streets", ordered by Street, only includes streets that begin with the letter provided</returns>
     Public Function QueryDistinctStreetByRouteStreets(ByVal streetletter As String) As DataTable
         Dim dbCommand As SqlCeCommand = New SqlCeCommand()
-        Dim resultSet As SqlCeResultSet
+        Dim resultSet As SqlCeResultSet = Nothing
         Dim dtLocal As DataTable = CreateStreetDataTable()
         Dim dtrowLocal As DataRow
 
@@ -534,6 +538,7 @@ Partial Public Class Database
             Dim errlogger As New ErrorLogger
             errlogger.save_error("QueryDistinctStreetByRouteStreets Exception: " & vbNewLine & ex.Message)
         Finally
+            If resultSet IsNot Nothing Then resultSet.Dispose()
             dbCommand.Dispose()
             dbCommand = Nothing
         End Try
@@ -549,7 +554,7 @@ Partial Public Class Database
     ''' <returns>Datatable. One column with streetname</returns>
     Public Function QueryDistinctStreetByRouteUploadedStreets(ByVal streetletter As String) As DataTable
         Dim dbCommand As SqlCeCommand = New SqlCeCommand()
-        Dim resultSet As SqlCeResultSet
+        Dim resultSet As SqlCeResultSet = Nothing
         Dim dtLocal As DataTable = CreateStreetDataTable()
         Dim dtrowLocal As DataRow
 
@@ -593,6 +598,7 @@ Partial Public Class Database
             Dim errlogger As New ErrorLogger
             errlogger.save_error("QueryDistinctStreetByRouteUploadedStreets Exception: " & vbNewLine & ex.Message)
         Finally
+            If resultSet IsNot Nothing Then resultSet.Dispose()
             dbCommand.Dispose()
             dbCommand = Nothing
         End Try
@@ -607,7 +613,7 @@ Partial Public Class Database
     ''' <remarks>Does not associate with ActiveZone</remarks>
     Public Function QueryDistinctUndeliveredStreetsStreets() As DataTable
         Dim dbCommand As SqlCeCommand = New SqlCeCommand()
-        Dim resultSet As SqlCeResultSet
+        Dim resultSet As SqlCeResultSet = Nothing
         Dim dtLocal As DataTable = CreateStreetDataTable()
         Dim dtrowLocal As DataRow
 
@@ -643,6 +649,7 @@ Partial Public Class Database
             Dim errlogger As New ErrorLogger
             errlogger.save_error("QueryDistinctUndeliveredStreetsStreets Exception: " & vbNewLine & ex.Message)
         Finally
+            If resultSet IsNot Nothing Then resultSet.Dispose()
             dbCommand.Dispose()
             dbCommand = Nothing
         End Try
@@ -657,7 +664,7 @@ Partial Public Class Database
     ''' <remarks>Does not associate with ActiveZone</remarks>
     Public Function QueryDistinctUploadedStreetsStreets() As DataTable
         Dim dbCommand As SqlCeCommand = New SqlCeCommand()
-        Dim resultSet As SqlCeResultSet
+        Dim resultSet As SqlCeResultSet = Nothing
         Dim dtLocal As DataTable = CreateStreetDataTable()
         Dim dtrowLocal As DataRow
 
@@ -693,6 +700,7 @@ Partial Public Class Database
             Dim errlogger As New ErrorLogger
             errlogger.save_error("QueryDistinctUploadedStreetsStreets Exception: " & vbNewLine & ex.Message)
         Finally
+            If resultSet IsNot Nothing Then resultSet.Dispose()
             dbCommand.Dispose()
             dbCommand = Nothing
         End Try

@@ -12,7 +12,7 @@ Partial Public Class Database
     ''' </summary>
     Public Function QueryDistinctStreetByRouteOpenTicketsStreets(ByVal streetletter As String) As DataTable
         Dim sqlCmd As New SqlCeCommand
-        Dim oRS As SqlCeResultSet
+        Dim oRS As SqlCeResultSet = Nothing
         Dim oDT As DataTable = CreateStreetDataTable()
         Try
 
@@ -56,6 +56,7 @@ Partial Public Class Database
             Dim editlog As New ErrorLogger()
             editlog.save_error("QueryDistinctStreetByRouteOpenTicketsStreets Exception: " & vbCrLf & exc.Message)
         Finally
+            If oRS IsNot Nothing Then oRS.Dispose()
             sqlCmd.Dispose()
             sqlCmd = Nothing
         End Try
@@ -135,6 +136,7 @@ Partial Public Class Database
     ''' </summary>
     Public Function QueryAllIndexesRouteData() As List(Of String)
         Dim sqlCmd As New SqlCeCommand
+        Dim oRS As SqlCeResultSet = Nothing
         Try
 
 
@@ -142,7 +144,6 @@ Partial Public Class Database
             sqlCmd.CommandTimeout = 0
             sqlCmd.CommandText = "SELECT INDEX_NAME FROM INFORMATION_SCHEMA.INDEXES WHERE (TABLE_NAME = 'RouteData') AND (INDEX_NAME NOT LIKE 'UQ%')"
             sqlCmd.CommandType = CommandType.Text
-            Dim oRS As SqlCeResultSet
             oRS = sqlCmd.ExecuteResultSet(ResultSetOptions.None)
             ' The list is cleared only after the query has run. If the query fails, the previous
             ' names stay; if a read fails, the list holds only the names read before the failure.
@@ -162,6 +163,7 @@ Partial Public Class Database
             Dim editlog As New ErrorLogger()
             editlog.save_error("QueryAllIndexesRouteData Exception: " & vbCrLf & exc.Message)
         Finally
+            If oRS IsNot Nothing Then oRS.Dispose()
             sqlCmd.Dispose()
             sqlCmd = Nothing
         End Try

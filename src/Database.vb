@@ -50,7 +50,7 @@ Partial Public Class Database
 
             ElseIf startuppath = "\SD Card\RalvoTec\RalvoTec Program Files" Then
                 If Not System.IO.Directory.Exists("\SD Card\CLDBArchive") Then
-                    System.IO.Directory.CreateDirectory("SD Card\CLDBArchive")
+                    System.IO.Directory.CreateDirectory("\SD Card\CLDBArchive")
                 End If
                 BackupPath = "\SD Card\CLDBArchive" & "\SQLMobileDB" + CurrentDateTime + ".sdf"
 
@@ -100,6 +100,7 @@ Partial Public Class Database
 
     Public Function QueryRFIDCountInventory() As Long
         Dim sqlcmd As New SqlCeCommand
+        Dim dr As SqlCeDataReader = Nothing
         Dim count As Long = 0
         Try
             sqlcmd = sqlCon.CreateCommand
@@ -107,7 +108,6 @@ Partial Public Class Database
             sqlcmd.CommandText = "SELECT COUNT(RFID) From Inventory"
             sqlcmd.CommandType = CommandType.Text
 
-            Dim dr As SqlCeDataReader
             dr = sqlcmd.ExecuteReader()
             If dr.Read Then
 
@@ -126,6 +126,7 @@ Partial Public Class Database
             Dim errLog As New ErrorLogger
             errLog.save_error("QueryInventoryRFIDCount Exception: " & vbNewLine & ex.Message)
         Finally
+            If dr IsNot Nothing Then dr.Dispose()
             sqlcmd.Dispose()
             sqlcmd = Nothing
         End Try
@@ -233,6 +234,7 @@ Partial Public Class Database
     ''' <remarks></remarks>
     Public Function QueryDuplicateRFIDInventory(rfid As String) As Boolean
         Dim sqlcmd As New SqlCeCommand
+        Dim dr As SqlCeDataReader = Nothing
         Dim verdict As Boolean = False
 
         Try
@@ -245,7 +247,6 @@ Partial Public Class Database
             idParam.DbType = System.Data.DbType.String
             idParam.Value = rfid
             sqlcmd.Parameters.Add(idParam)
-            Dim dr As SqlCeDataReader
             dr = sqlcmd.ExecuteReader()
             ' Only the first row is looked at. An RFID stored as an empty string counts as no
             ' duplicate, and so does a failed query (verdict stays False).
@@ -269,6 +270,7 @@ Partial Public Class Database
             Dim errLog As New ErrorLogger
             errLog.save_error("QueryDuplicateRFID Exception: " & vbNewLine & ex.Message)
         Finally
+            If dr IsNot Nothing Then dr.Dispose()
             sqlcmd.Dispose()
             sqlcmd = Nothing
         End Try
@@ -282,7 +284,7 @@ Partial Public Class Database
     ''' <remarks></remarks>
     Public Function QueryAllTagsInventory() As DataTable
         Dim sqlcmd As New SqlCeCommand
-        Dim dr As SqlCeResultSet
+        Dim dr As SqlCeResultSet = Nothing
         Dim results As New DataTable
 
         ' The columns are added without a type, so they hold strings, and a DBNull from the reader
@@ -326,6 +328,7 @@ Partial Public Class Database
             Dim errLog As New ErrorLogger
             errLog.save_error("QueryAllTags Exception: " & vbNewLine & ex.Message)
         Finally
+            If dr IsNot Nothing Then dr.Dispose()
             sqlcmd.Dispose()
             sqlcmd = Nothing
         End Try
@@ -339,6 +342,7 @@ Partial Public Class Database
 
     Public Function QuerySystemIDExistsRouteData(systemid As String) As String
         Dim sqlcmd As New SqlCeCommand
+        Dim dr As SqlCeResultSet = Nothing
         Dim result As String = ""
         Try
             sqlcmd = sqlCon.CreateCommand
@@ -352,7 +356,7 @@ Partial Public Class Database
             systemidParam.Value = systemid
             sqlcmd.Parameters.Add(systemidParam)
 
-            Dim dr As SqlCeResultSet = sqlcmd.ExecuteResultSet(ResultSetOptions.None)
+            dr = sqlcmd.ExecuteResultSet(ResultSetOptions.None)
             If dr.Read Then
                 ' Only the first matching row is read. The status comes back upper-cased, and ""
                 ' means no row was found or an error was logged. A NULL DeliveryStatus throws in
@@ -368,6 +372,7 @@ Partial Public Class Database
             Dim errLog As New ErrorLogger
             errLog.save_error("QuerySystemIDExistsRouteData Exception: " & vbNewLine & ex.Message)
         Finally
+            If dr IsNot Nothing Then dr.Dispose()
             sqlcmd.Dispose()
             sqlcmd = Nothing
         End Try
@@ -610,6 +615,7 @@ Partial Public Class Database
     ''' <remarks></remarks>
     Public Function QueryAddressRouteData(street As String, house As String, suffix As String) As RouteDataInformation
         Dim sqlcmd As New SqlCeCommand
+        Dim dr As SqlCeResultSet = Nothing
         Dim rdi As New RouteDataInformation
 
         Try
@@ -640,7 +646,7 @@ Partial Public Class Database
             suffixParam.Value = suffix
             sqlcmd.Parameters.Add(suffixParam)
 
-            Dim dr As SqlCeResultSet = sqlcmd.ExecuteResultSet(ResultSetOptions.None)
+            dr = sqlcmd.ExecuteResultSet(ResultSetOptions.None)
 
             Dim count As Integer = 0
             While dr.Read
@@ -673,6 +679,7 @@ Partial Public Class Database
             Dim errLog As New ErrorLogger
             errLog.save_error("QueryAddressRouteData Exception: " & vbNewLine & ex.Message)
         Finally
+            If dr IsNot Nothing Then dr.Dispose()
             sqlcmd.Dispose()
             sqlcmd = Nothing
         End Try

@@ -13,6 +13,7 @@ Partial Public Class Database
         ' Assigned up front so Finally always has a command to dispose, even when CreateCommand
         ' throws.
         Dim _Command As SqlCeCommand = New SqlCeCommand
+        Dim dr As SqlCeResultSet = Nothing
         Try
             _Command = sqlCon.CreateCommand()
             _Command.CommandTimeout = 0
@@ -33,7 +34,7 @@ Partial Public Class Database
             Param2.Value = house
             _Command.Parameters.Add(Param2)
 
-            Dim dr As SqlCeResultSet = _Command.ExecuteResultSet(ResultSetOptions.None)
+            dr = _Command.ExecuteResultSet(ResultSetOptions.None)
 
             ' COUNT yields a single row, so this loop assigns once.
             While dr.Read
@@ -50,6 +51,7 @@ Partial Public Class Database
             Dim log As New ErrorLogger
             log.save_error("QueryAddressFloorRouteData Exception: " & vbNewLine & ex.Message)
         Finally
+            If dr IsNot Nothing Then dr.Dispose()
             _Command.Dispose()
             _Command = Nothing
         End Try
@@ -63,6 +65,7 @@ Partial Public Class Database
     ''' </summary>
     Public Function QueryRFIDRouteData(ByVal rfid As String) As RouteDataInformation
         Dim _Command As SqlCeCommand = New SqlCeCommand
+        Dim dr As SqlCeResultSet = Nothing
         Dim rdata As New RouteDataInformation
         Try
             _Command = sqlCon.CreateCommand()
@@ -78,7 +81,6 @@ Partial Public Class Database
             Param1.Value = rfid
             _Command.Parameters.Add(Param1)
 
-            Dim dr As SqlCeResultSet
             dr = _Command.ExecuteResultSet(ResultSetOptions.None)
 
             Dim _count As Integer = 0
@@ -109,6 +111,7 @@ Partial Public Class Database
             Dim log As New ErrorLogger
             log.save_error("QueryRFIDRouteData Exception: " & vbNewLine & ex.Message)
         Finally
+            If dr IsNot Nothing Then dr.Dispose()
             _Command.Dispose()
             _Command = Nothing
         End Try
@@ -122,6 +125,7 @@ Partial Public Class Database
     ''' </summary>
     Public Function QueryDuplicateStreetNameStreets(ByVal street As String) As Boolean
         Dim _Command As SqlCeCommand = New SqlCeCommand
+        Dim dr As SqlCeResultSet = Nothing
         Dim _unique As Boolean = False
         Try
             _Command = sqlCon.CreateCommand()
@@ -135,7 +139,6 @@ Partial Public Class Database
             Param1.Value = street
             _Command.Parameters.Add(Param1)
 
-            Dim dr As SqlCeResultSet
             dr = _Command.ExecuteResultSet(ResultSetOptions.None)
 
             ' Only whether a first row exists matters; the number of duplicates is never checked.
@@ -155,6 +158,7 @@ Partial Public Class Database
             log.save_error("QueryDuplicateStreetNameStreets Exception: " & vbNewLine & ex.Message)
             _unique = False
         Finally
+            If dr IsNot Nothing Then dr.Dispose()
             _Command.Dispose()
             _Command = Nothing
         End Try
@@ -167,6 +171,8 @@ Partial Public Class Database
     ''' </summary>
     Public Function QueryCompletedStreetsRouteData(ByVal completed As String) As List(Of String)
         Dim _Command As SqlCeCommand = New SqlCeCommand
+        Dim str As SqlCeResultSet = Nothing
+        Dim newdr As SqlCeResultSet = Nothing
         Dim cmd As SqlCeCommand = New SqlCeCommand
         Dim _list As New List(Of String)
         Try
@@ -182,7 +188,6 @@ Partial Public Class Database
             Param1.DbType = DbType.String
             Param1.Value = completed
             _Command.Parameters.Add(Param1)
-            Dim str As SqlCeResultSet
             str = _Command.ExecuteResultSet(ResultSetOptions.None)
             ' All names are collected before any per-street count runs, so the second query only
             ' starts once this result set has been read to the end.
@@ -190,6 +195,8 @@ Partial Public Class Database
             While str.Read
                 dr.Add(str.GetString(0))
             End While
+            str.Close()
+            str.Dispose()
             If dr.Count > 0 Then
                 Dim _count As Integer = 0
                 For Each item As String In dr
@@ -204,7 +211,6 @@ Partial Public Class Database
                     cmdparam.DbType = DbType.String
                     cmdparam.Value = item
                     cmd.Parameters.Add(cmdparam)
-                    Dim newdr As SqlCeResultSet
                     newdr = cmd.ExecuteResultSet(ResultSetOptions.None)
                     If newdr.Read Then
                         _count = newdr.GetInt32(0)
@@ -218,6 +224,9 @@ Partial Public Class Database
                             exStreet = item & " " & _count
                         End If
                     End If
+                    newdr.Close()
+                    newdr.Dispose()
+                    cmd.Dispose()
                     cmdparam = Nothing
                 Next
             End If
@@ -228,6 +237,8 @@ Partial Public Class Database
             Dim log As New ErrorLogger
             log.save_error("QueryCompletedStreetsRouteData Exception: " & vbNewLine & ex.Message)
         Finally
+            If str IsNot Nothing Then str.Dispose()
+            If newdr IsNot Nothing Then newdr.Dispose()
             _Command.Dispose()
             _Command = Nothing
             cmd.Dispose()
@@ -568,7 +579,7 @@ Partial Public Class Database
     ''' </summary>
     Public Function QueryByStreetRouteData(ByVal street As String, ByVal deliverystatus As String) As DataTable
         Dim _Command As SqlCeCommand = New SqlCeCommand
-        Dim dr As SqlCeResultSet
+        Dim dr As SqlCeResultSet = Nothing
         Dim dt As DataTable = CreateRouteDataDataTable()
         Dim drow As DataRow
         Try
@@ -620,6 +631,7 @@ Partial Public Class Database
             Dim log As New ErrorLogger
             log.save_error("QueryByStreetRouteData Exception: " & vbNewLine & ex.Message)
         Finally
+            If dr IsNot Nothing Then dr.Dispose()
             _Command.Dispose()
             _Command = Nothing
         End Try

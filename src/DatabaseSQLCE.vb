@@ -11,7 +11,7 @@ Partial Public Class Database
         ' The command is created with New so that the Finally block always has something to
         ' dispose. If sqlCon.CreateCommand throws, sqlCom still holds this instance.
         Dim sqlCom As New SqlCeCommand
-        Dim sqlRs As SqlCeResultSet
+        Dim sqlRs As SqlCeResultSet = Nothing
         ' The table is created before the Try, so a table is always returned, even after an error.
         Dim dtHighToLowRouteData As DataTable = CreateRouteDataDataTable()
         Try
@@ -69,6 +69,7 @@ Partial Public Class Database
             Dim err As New ErrorLogger
             err.save_error("QueryByStreetHighToLowRouteData Exception: " & vbNewLine & ex.Message)
         Finally
+            If sqlRs IsNot Nothing Then sqlRs.Dispose()
             sqlCom.Dispose()
             sqlCom = Nothing
         End Try
@@ -80,7 +81,7 @@ Partial Public Class Database
     ''' </summary>
     Public Function QueryByStreetEvenRouteData(ByVal street As String, ByVal deliverystatus As String) As DataTable
         Dim sqlCom As New SqlCeCommand
-        Dim sqlRs As SqlCeResultSet
+        Dim sqlRs As SqlCeResultSet = Nothing
         Dim dtEvenRouteData As DataTable = CreateRouteDataDataTable()
         Try
             sqlCom = sqlCon.CreateCommand
@@ -125,6 +126,7 @@ Partial Public Class Database
             Dim err As New ErrorLogger
             err.save_error("QueryByStreetEvenRouteData Exception: " & vbNewLine & ex.Message)
         Finally
+            If sqlRs IsNot Nothing Then sqlRs.Dispose()
             sqlCom.Dispose()
             sqlCom = Nothing
         End Try
@@ -136,7 +138,7 @@ Partial Public Class Database
     ''' </summary>
     Public Function QueryByStreetEvenHighToLowRouteData(ByVal street As String, ByVal deliverystatus As String) As DataTable
         Dim sqlCom As New SqlCeCommand
-        Dim sqlRs As SqlCeResultSet
+        Dim sqlRs As SqlCeResultSet = Nothing
         Dim dtHighToLowEvenRouteData As DataTable = CreateRouteDataDataTable()
         Try
             sqlCom = sqlCon.CreateCommand
@@ -181,6 +183,7 @@ Partial Public Class Database
             Dim err As New ErrorLogger
             err.save_error("QueryByStreetEvenHighToLowRouteData Exception: " & vbNewLine & ex.Message)
         Finally
+            If sqlRs IsNot Nothing Then sqlRs.Dispose()
             sqlCom.Dispose()
             sqlCom = Nothing
         End Try
@@ -192,7 +195,7 @@ Partial Public Class Database
     ''' </summary>
     Public Function QueryByStreetOddRouteData(ByVal street As String, ByVal deliverystatus As String) As DataTable
         Dim sqlCom As New SqlCeCommand
-        Dim sqlRs As SqlCeResultSet
+        Dim sqlRs As SqlCeResultSet = Nothing
         Dim dtOddRouteData As DataTable = CreateRouteDataDataTable()
         Try
             sqlCom = sqlCon.CreateCommand
@@ -237,6 +240,7 @@ Partial Public Class Database
             Dim err As New ErrorLogger
             err.save_error("QueryByStreetOddRouteData Exception: " & vbNewLine & ex.Message)
         Finally
+            If sqlRs IsNot Nothing Then sqlRs.Dispose()
             sqlCom.Dispose()
             sqlCom = Nothing
         End Try
@@ -248,7 +252,7 @@ Partial Public Class Database
     ''' </summary>
     Public Function QueryByStreetOddHighToLowRouteData(ByVal street As String, ByVal deliverystatus As String) As DataTable
         Dim sqlCom As New SqlCeCommand
-        Dim sqlRs As SqlCeResultSet
+        Dim sqlRs As SqlCeResultSet = Nothing
         Dim dtHighToLowOddRouteData As DataTable = CreateRouteDataDataTable()
         Try
             sqlCom = sqlCon.CreateCommand
@@ -293,6 +297,7 @@ Partial Public Class Database
             Dim err As New ErrorLogger
             err.save_error("QueryByStreetOddHighToLowRouteData Exception: " & vbNewLine & ex.Message)
         Finally
+            If sqlRs IsNot Nothing Then sqlRs.Dispose()
             sqlCom.Dispose()
             sqlCom = Nothing
         End Try
@@ -305,6 +310,7 @@ Partial Public Class Database
     ''' </summary>
     Public Function QueryDistinctUploadedStreetRouteData(ByVal deliverystatus As String) As List(Of String)
         Dim sqlCom As New SqlCeCommand
+        Dim sqlRs As SqlCeResultSet = Nothing
         Dim lstDistinctStreetList As New List(Of String)
         Try
             sqlCom = sqlCon.CreateCommand
@@ -318,7 +324,7 @@ Partial Public Class Database
             sqlPam_deliverystatus.DbType = DbType.String
             sqlPam_deliverystatus.Value = deliverystatus
             sqlCom.Parameters.Add(sqlPam_deliverystatus)
-            Dim sqlRs As SqlCeResultSet = sqlCom.ExecuteResultSet(ResultSetOptions.None)
+            sqlRs = sqlCom.ExecuteResultSet(ResultSetOptions.None)
             While sqlRs.Read
                 ' Street must be non-null in every matching row. GetString throws on a null value,
                 ' and the catch then returns the partial list.
@@ -333,6 +339,7 @@ Partial Public Class Database
             Dim err As New ErrorLogger
             err.save_error("QueryDistinctUploadedStreetRouteData Exception: " & vbNewLine & ex.Message)
         Finally
+            If sqlRs IsNot Nothing Then sqlRs.Dispose()
             sqlCom.Dispose()
             sqlCom = Nothing
         End Try

@@ -37,7 +37,22 @@ Public Class DatabaseTests
         Assert.True(settings.ServiceCenterEnable)
         Assert.Equal("COM7", settings.MotorollaCOMPort)
         Assert.Equal("NA,", settings.InventoryLocations)
+        Assert.Equal("", settings.FieldSite)
+        Assert.True(db.UpdateFieldSiteSetting("northfield"))
+        Assert.Equal("northfield", db.QuerySettings().FieldSite)
         db.CloseAndDisposeConnection()
+    End Sub
+
+    <Fact>
+    Public Sub ImportOfSeveralDoneStreetsLeavesTheDatabaseFreeForOthers()
+        Using app As New RunningProgram()
+            IO.File.WriteAllLines(Path.Combine(app.Folder, "New Tickets", "a.csv"), {"SystemID,StreetName,HouseNumber,UnitNumber,ServiceType,RFID,CartSize,CartType,TicketStatus",
+                                  "1,Ash St,12,,DEL,,96,Refuse,COMPLETED", "2,Elm St,5,,DEL,,96,Refuse,COMPLETED"})
+            app.Click(app.Main.FileImport)
+            Assert.Equal("Import Complete! 2 records", app.OnUi(Function() app.Main.StatusBar.Text))
+            ' Another connection to the file, as the comments dialog and the inventory scan open, can still write.
+            Assert.Equal("1", RunningProgram.Query("UPDATE Streets SET OpenTickets = 1 WHERE StreetName = 'Ash St'; SELECT changes();"))
+        End Using
     End Sub
 
     <Fact>
