@@ -92,12 +92,14 @@ Public Class GPS
         'Begin closing
         IsClosing = True
 
-        'Pause for 400ms and then flush remaining values
+        'Pause for 400ms
         Thread.Sleep(400)
-        serialPort.DiscardInBuffer()
 
         'Close the triggering events
         If serialPort.IsOpen = True Then
+
+            'Flush remaining values
+            serialPort.DiscardInBuffer()
 
             'Shutdown the reader
             serialPort.Close()

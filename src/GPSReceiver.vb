@@ -201,11 +201,11 @@ Public Class GPSReceiver
         strValues = strLine.Split(CChar(","))
 
         ' In $GPGGA, field 6 is fix quality (0 means no fix) and field 7 the satellites used; the
-        ' length check guarantees field 7 exists.
+        ' length check guarantees field 7 exists. Val reads the empty fields sent before a fix as 0.
         If strValues(0) = "$GPGGA" Then
 
             If strValues.Length >= 8 Then
-                iToken = Convert.ToInt32(strValues(6))
+                iToken = CInt(Val(strValues(6)))
 
                 If iToken = 0 Then
                     Fix = False
@@ -213,7 +213,7 @@ Public Class GPSReceiver
                     Fix = True
                 End If
 
-                SatelliteCount = Convert.ToInt32(strValues(7))
+                SatelliteCount = CInt(Val(strValues(7)))
             End If
 
         End If
@@ -261,8 +261,8 @@ Public Class GPSReceiver
             ' Close the serial port if it is open.
             bIsClosing = True
             Sleep(400)
-            serialPort.DiscardInBuffer()
             If serialPort.IsOpen Then
+                serialPort.DiscardInBuffer()
                 serialPort.Close()
             End If
             AT_GPS_Power(False)

@@ -183,7 +183,8 @@ Public Class frmAddAddress
 
     Private Sub btnAddAddress_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAddService.Click
         ' The button is disabled at once so a second tap cannot insert the same ticket twice. It
-        ' stays disabled until one of the input handlers re-evaluates the fields.
+        ' stays disabled until one of the input handlers re-evaluates the fields, or an error
+        ' below lets the user try again.
         btnAddService.Enabled = False
         Try
 
@@ -272,6 +273,8 @@ Public Class frmAddAddress
         Catch ex As Exception
             Dim e_log As New ErrorLogger
             e_log.save_error("frmAddAddress_btnAddAddress_Click Error: " & ex.Message)
+            MsgBox("Error, unable to add the service to the database!" & vbCrLf & ex.Message)
+            btnAddService.Enabled = True
         End Try
     End Sub
 
@@ -296,8 +299,8 @@ Public Class frmAddAddress
 
     Private Sub cboCartSize_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboCartSize.SelectedIndexChanged
         ' The DEL row stores the size without the unit word. For example, "96 Gallon" is stored as
-        ' "96".
-        strSelectedCartSize = cboCartSize.Text.Replace(" Gallon", "")
+        ' "96" and "2 Yard" as "2".
+        strSelectedCartSize = cboCartSize.Text.Replace(" Gallon", "").Replace(" Yard", "")
 
         If cboCartSize.Text <> "" Then
             bCartSizeSelected = True

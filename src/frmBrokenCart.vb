@@ -69,7 +69,7 @@ Public Class frmBrokenCart
 
             Case "Broken Lock Bar"
 
-                strDamagedPart = ""
+                strDamagedPart = "Lock Bar"
 
             Case "Broken Wheel"
 

@@ -203,17 +203,17 @@ Public Class frmConfigureSizesTypes
         'delete it from the configuration list?
         If result = MsgBoxResult.Yes Then
             If cboSelect.Text = "Cart Sizes" Then
-                ' Removal matches on the entry's text plus its trailing comma, not on row
-                ' position.
-                frmMain.strCartSizes = frmMain.strCartSizes.Replace(strType & ",", "")
+                ' Removal takes out the entry at the row's position, so an entry that ends
+                ' another entry, or a second copy of it, stays.
+                frmMain.strCartSizes = RemoveEntry(frmMain.strCartSizes, intCurrentRowIndex)
             ElseIf cboSelect.Text = "Cart Types" Then
-                frmMain.strCartTypes = frmMain.strCartTypes.Replace(strType & ",", "")
+                frmMain.strCartTypes = RemoveEntry(frmMain.strCartTypes, intCurrentRowIndex)
             ElseIf cboSelect.Text = "Unsuccessful Reasons" Then
-                frmMain.strUnsuccessfulReasons = frmMain.strUnsuccessfulReasons.Replace(strType & ",", "")
+                frmMain.strUnsuccessfulReasons = RemoveEntry(frmMain.strUnsuccessfulReasons, intCurrentRowIndex)
             ElseIf cboSelect.Text = "Inventory Statuses" Then
-                frmMain.strInventoryStatus = frmMain.strInventoryStatus.Replace(strType & ",", "")
+                frmMain.strInventoryStatus = RemoveEntry(frmMain.strInventoryStatus, intCurrentRowIndex)
             ElseIf cboSelect.Text = "Inventory Locations" Then
-                frmMain.strInventoryLocations = frmMain.strInventoryLocations.Replace(strType & ",", "")
+                frmMain.strInventoryLocations = RemoveEntry(frmMain.strInventoryLocations, intCurrentRowIndex)
             End If
             'repopulate the data grid
             PopulateDataGrid()
@@ -221,6 +221,17 @@ Public Class frmConfigureSizesTypes
         'reenable this button
         btnRemove.Enabled = True
     End Sub
+
+    ''' <summary>
+    ''' The list split as the grid rows were built, without the entry at the index, each entry
+    ''' again followed by a comma.
+    ''' </summary>
+    Private Function RemoveEntry(ByVal strList As String, ByVal intIndex As Integer) As String
+        Dim lstEntries As New List(Of String)((strList.TrimEnd(",")).Split(","))
+        lstEntries.RemoveAt(intIndex)
+        If lstEntries.Count = 0 Then Return ""
+        Return String.Join(",", lstEntries.ToArray()) & ","
+    End Function
 
     Private Sub btnMoveUp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnMoveUp.Click
         btnMoveUp.Enabled = False

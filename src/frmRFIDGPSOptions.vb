@@ -71,7 +71,10 @@ Public Class frmRFIDGPSOptions
             chkLiveAcquisition.Enabled = True
 
         Else
-            'Turn off GPS
+            'Turn off GPS, ending live acquisition first
+            chkLiveAcquisition.Checked = False
+            frmMain.GPSReceiver.LiveAcquisition = False
+            tmrLiveGPSData.Enabled = False
             frmMain.GPSReceiver.Close()
             frmMain.bGPSEnabled = False
             frmMain.GPSStatus.Text = "GPS Off"
@@ -136,9 +139,8 @@ Public Class frmRFIDGPSOptions
                 date1 = CDate(frmMain.GPSReceiver.GPSTime.Substring(0, 2) & ":" & frmMain.GPSReceiver.GPSTime.Substring(2, 2) & ":" & frmMain.GPSReceiver.GPSTime.Substring(4, 2))
             End If
 
-            ' CDate returns an unspecified-kind value, which ToLocalTime treats as UTC. The hour
-            ' is added after that conversion.
-            txtGPSDateTime.Text = date1.ToLocalTime().AddHours(1)
+            ' CDate returns an unspecified-kind value, which ToLocalTime treats as UTC.
+            txtGPSDateTime.Text = date1.ToLocalTime()
 
         Else
             txtGPSDateTime.Text = frmMain.strGPSDateTime
@@ -173,7 +175,7 @@ Public Class frmRFIDGPSOptions
         If frmMain.bIntermecDevice = False And frmMain.bMotorolaDevice = False Then
             If frmMain.GPSReceiver.GPSTime <> "" Then
                 localtime = CDate(frmMain.GPSReceiver.GPSTime.Substring(0, 2) & ":" & frmMain.GPSReceiver.GPSTime.Substring(2, 2) & ":" & frmMain.GPSReceiver.GPSTime.Substring(4, 2))
-                txtGPSDateTime.Text = localtime.ToLocalTime().AddHours(1)
+                txtGPSDateTime.Text = localtime.ToLocalTime()
             End If
         Else
             If InStr(frmMain.GPSReceiver.GPSTime, ":") <> 0 Then

@@ -179,10 +179,16 @@ Public Class frmSetDateTime
 
     Private Sub btnClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClose.Click
 
-        ' The string is built month/day/year and is parsed by CDate using the device's current
-        ' culture. The hour is already 24-hour, with AM or PM added after, so 1:05 PM on 7 March
-        ' 2014 becomes "3/7/2014 13:5:00 PM".
-        frmMain.CurrentDateTime = CDate(iMonth & "/" & iDay & "/" & iYear & " " & iHour & ":" & iMinute & ":00 " & strAMPM)
+        ' A day the chosen month does not have, such as 31 April, is refused and the lists stay
+        ' open.
+        If iDay > Date.DaysInMonth(iYear, iMonth) Then
+            MsgBox("Error, the month selected has only " & Date.DaysInMonth(iYear, iMonth) & " days, please select another day.")
+            Exit Sub
+        End If
+
+        ' The date is built from its parts, whatever order the device's culture writes dates in.
+        ' The hour is already 24-hour, so 1:05 PM on 7 March 2014 is 13:05.
+        frmMain.CurrentDateTime = New DateTime(iYear, iMonth, iDay, iHour, iMinute, 0)
 
         ' The chosen moment is taken as local time, and the main screen receives it as universal
         ' time.

@@ -11,7 +11,8 @@ Public Class frmTransactionHistoryUndo
     Private Sub btnRemoveTransactions_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRemoveTransactions.Click
 
         ' Disabled while the undo runs so a second tap cannot start another undo of the same row;
-        ' it is enabled again at the end whether or not the user confirms.
+        ' after a confirmed undo PopulateDataGrid enables it only if rows are left, otherwise it
+        ' is enabled again at the end.
         btnRemoveTransactions.Enabled = False
 
         Dim result As MsgBoxResult
@@ -55,9 +56,11 @@ Public Class frmTransactionHistoryUndo
             ' Set only when an undo was confirmed.
             frmMain.AddressChangeFlag = True
 
-        End If
+        Else
 
-        btnRemoveTransactions.Enabled = True
+            btnRemoveTransactions.Enabled = True
+
+        End If
 
     End Sub
 

@@ -19,11 +19,11 @@ Public Class frmUnsuccessful
     Private Sub cboUnsuccessfulReasons_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboUnsuccessfulReasons.SelectedIndexChanged
         strUnsuccessfulReason = cboUnsuccessfulReasons.Text ' load the string with value of the combo box 
         ' The text must match the configured reason exactly. Save stays disabled until the serial
-        ' length is valid.
+        ' length is valid; a serial typed before keeps counting.
         If cboUnsuccessfulReasons.Text = "No RFID Tag" Then
             lblSerialNumber.Visible = True
             txtSerialNumber.Visible = True
-            btnSave.Enabled = False
+            btnSave.Enabled = (txtSerialNumber.TextLength > 5 And txtSerialNumber.TextLength < 13)
         Else
             lblSerialNumber.Visible = False
             txtSerialNumber.Visible = False

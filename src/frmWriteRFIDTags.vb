@@ -513,17 +513,20 @@ Public Class frmWriteRFIDTags
             'INTERMEC UNLOCK SEQUENCE  
             ''''''''''''''''''''''''
             Dim strRetVal As String = ""
+            Dim strPassword As String = INTERMEC_PASSWORD
             Dim strCMD As String = "PROTECT OFF HEX(1:4,2) PASSWORD=HCE1234CE"
 
             strRetVal = frmMain.RFIDReader.Execute(strCMD)
             If InStr(strRetVal, "LCKOK") <> Nothing Then
             Else
                 Dim strRetVal2 As String = ""
-                ' The fallback for tags whose password is still all zeros.
+                ' The fallback for tags whose password is still all zeros; the TID below then
+                ' takes the same password.
                 Dim strCMD2 As String = "PROTECT OFF HEX(1:4,2) PASSWORD=H00000000"
 
                 strRetVal = frmMain.RFIDReader.Execute(strCMD2)
                 If InStr(strRetVal, "LCKOK") <> Nothing Then
+                    strPassword = "H00000000"
                 Else
                     Return False
                 End If
@@ -531,7 +534,7 @@ Public Class frmWriteRFIDTags
 
             'Start unlocking the TID
             strRetVal = ""
-            strCMD = "PROTECT OFF HEX(0:4,4) PASSWORD=HCE1234CE"
+            strCMD = "PROTECT OFF HEX(0:4,4) PASSWORD=" & strPassword
 
             strRetVal = frmMain.RFIDReader.Execute(strCMD)
             If InStr(strRetVal, "LCKOK") <> Nothing Then

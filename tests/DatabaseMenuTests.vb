@@ -34,11 +34,11 @@ Public Class DatabaseMenuTests
         Return add
     End Function
 
-    Private Shared Sub AddService(app As RunningProgram, add As frmAddAddress, house As String, service As String)
+    Private Shared Sub AddService(app As RunningProgram, add As frmAddAddress, house As String, service As String, Optional size As String = "64 Gallon")
         Fill(add, Sub()
                       add.txtHouseNumber.Text = house
                       add.cboServiceType.SelectedItem = service
-                      add.cboCartSize.SelectedItem = "64 Gallon"
+                      add.cboCartSize.SelectedItem = size
                       add.cboCartType.SelectedItem = "Trash"
                   End Sub)
         app.Press(add.btnAddService)
@@ -75,6 +75,18 @@ Public Class DatabaseMenuTests
             Assert.Equal("S12|DEL,ADHOC-1|REPAIR,ADHOC-2|REM,ADHOC-3|DEL", RunningProgram.Query("SELECT group_concat(SystemID||'|'||ServiceType) FROM RouteData WHERE House='12'"))
             Assert.Equal("ADHOC|REM", RunningProgram.Query("SELECT SystemID||'|'||ServiceType FROM RouteData WHERE House='7'"))
             Assert.Equal("4,7,12,12,12", Houses(app))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AddServiceStoresAYardSizeAsItsNumber()
+        Dim yard As String = "INSERT INTO Settings VALUES (0,0,'96 Gallon,2 Yard,','Trash,','Vacant Lot,',45,25,55,55,75,85,160,60,60,'',0,0,0,'COM7','Inventory,','NA,','','','');"
+        Using app As New RunningProgram(Seed & yard)
+            app.Click(app.Main.DatabaseAddAddress)
+            Dim add As frmAddAddress = RunningProgram.Dialog()
+            AddService(app, add, "9", "DEL", "2 Yard")
+            app.Press(add.btnClose)
+            Assert.Equal("DEL|2|Trash", RunningProgram.Query("SELECT ServiceType||'|'||CartSize||'|'||CartType FROM RouteData WHERE House='9'"))
         End Using
     End Sub
 
@@ -171,6 +183,20 @@ Public Class DatabaseMenuTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub UndoOfTheLastTransactionLeavesNothingToUndo()
+        Using app As New RunningProgram(Seed)
+            app.Click(app.Main.DatabaseTransactionHistoryUndo)
+            Dim history As frmTransactionHistoryUndo = RunningProgram.Dialog()
+            Fill(history, Sub() history.cboFilter.SelectedItem = "A")
+            app.Press(history.btnRemoveTransactions)
+            app.Reply("undo 12 Ash St", "Yes")
+            Assert.Equal("0", RunningProgram.Query("SELECT COUNT(*) FROM Transactions"))
+            Assert.False(app.OnUi(Function() history.btnRemoveTransactions.Enabled))
+            app.Press(history.btnClose)
+        End Using
+    End Sub
+
     Private Shared Function Rows(config As frmConfigureSizesTypes) As String
         Return String.Join(",", CType(config.dgConfigure.DataSource, DataTable).Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))))
     End Function
@@ -189,6 +215,30 @@ Public Class DatabaseMenuTests
             app.Press(config.btnClose)
             Assert.Equal("96 Gallon,64 Gallon,35 Gallon,32 Gallon,48 Gallon,", RunningProgram.Query("SELECT CartSizes FROM Settings"))
             Assert.Equal("96 Gallon,64 Gallon,35 Gallon,32 Gallon,48 Gallon", app.OnUi(Function() Items(app.Main.cboCartSize)))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub RemoveTakesOutOnlyTheSelectedRow()
+        Using app As New RunningProgram(Seed)
+            app.Click(app.Main.DatabaseCartSizesServiceTypes)
+            Dim config As frmConfigureSizesTypes = RunningProgram.Dialog()
+            Fill(config, Sub() config.cboSelect.SelectedItem = "Cart Sizes")
+            For Each size As String In {"4 Gallon", "32 Gallon"}
+                app.Press(config.btnAdd)
+                Dim input As frmAddSizeTypeInput = RunningProgram.Dialog()
+                Fill(input, Sub() input.txtSizeType.Text = size)
+                app.Press(input.btnDone)
+            Next
+            Fill(config, Sub() config.dgConfigure.CurrentRowIndex = 5)
+            app.Press(config.btnRemove)
+            app.Answer("Yes")
+            Assert.Equal("96 Gallon,64 Gallon,35 Gallon,32 Gallon,4 Gallon", app.OnUi(Function() Rows(config)))
+            Fill(config, Sub() config.dgConfigure.CurrentRowIndex = 4)
+            app.Press(config.btnRemove)
+            app.Answer("Yes")
+            app.Press(config.btnClose)
+            Assert.Equal("96 Gallon,64 Gallon,35 Gallon,32 Gallon,", RunningProgram.Query("SELECT CartSizes FROM Settings"))
         End Using
     End Sub
 

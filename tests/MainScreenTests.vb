@@ -202,7 +202,13 @@ Public Class MainScreenTests
             DeviceTests.SelectHouse(app, "7")
             DeviceTests.Read(app, "E20000000000000000000007")
             app.Tap(app.Main.picBoxSubmit)
-            Assert.Equal("4|Wheel(s)|Wheel off" & vbLf & "7||", RunningProgram.Query("SELECT Address, BrokenComponent, BrokenComments FROM Transactions WHERE Address IN ('4', '7') ORDER BY Address"))
+            app.Click(app.Main.OptionsCartService)
+            OnDialog(Sub() Control(Of ListBox)("lstDamage").SelectedItem = "Broken Lock Bar")
+            app.Press(Control(Of Button)("btnSubmit"))
+            DeviceTests.SelectHouse(app, "12")
+            DeviceTests.Read(app, "E20000000000000000000012")
+            app.Tap(app.Main.picBoxSubmit)
+            Assert.Equal("12|Lock Bar|" & vbLf & "4|Wheel(s)|Wheel off" & vbLf & "7||", RunningProgram.Query("SELECT Address, BrokenComponent, BrokenComments FROM Transactions WHERE Address IN ('4', '7', '12') ORDER BY Address"))
         End Using
     End Sub
 
@@ -280,6 +286,32 @@ Public Class MainScreenTests
             app.Press(Control(Of Button)("btnClose"))
             Assert.Equal(New Date(2014, 3, 7, 13, 5, 0, DateTimeKind.Local).ToUniversalTime(), app.OnUi(Function() app.Main.CurrentDateTime))
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub ClockDialogRefusesADayTheMonthLacksAndReadsNoCulture()
+        ' The test thread's culture goes with each action it runs on the program's thread.
+        Dim culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-GB")
+        Try
+            Using app As New RunningProgram(Seed)
+                app.Act(Sub() Call New frmSetDateTime().ShowDialog())
+                OnDialog(Sub()
+                             Control(Of ComboBox)("cboYear").SelectedItem = "2014"
+                             Control(Of ComboBox)("cboMonth").SelectedItem = "4"
+                             Control(Of ComboBox)("cboDay").SelectedItem = "31"
+                             Control(Of ComboBox)("cboHour").SelectedItem = "01:00 PM"
+                             Control(Of ComboBox)("cboMinute").SelectedItem = "05"
+                         End Sub)
+                app.Press(Control(Of Button)("btnClose"))
+                app.Reply("the month selected has only 30 days", "OK")
+                OnDialog(Sub() Control(Of ComboBox)("cboDay").SelectedItem = "7")
+                app.Press(Control(Of Button)("btnClose"))
+                Assert.Equal(New Date(2014, 4, 7, 13, 5, 0, DateTimeKind.Local).ToUniversalTime(), app.OnUi(Function() app.Main.CurrentDateTime))
+            End Using
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = culture
+        End Try
     End Sub
 
     ' Rules the jobs rest on.
