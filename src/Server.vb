@@ -161,7 +161,7 @@ Public Class Server
 
         Try
             Dim uri As New Uri("https://" & fieldsite & ".routeportal.example/api/token/")
-            Dim DataBytes As Byte() = System.Text.UTF8Encoding.UTF8.GetBytes("username=" & username & "&password=" & password)
+            Dim DataBytes As Byte() = System.Text.UTF8Encoding.UTF8.GetBytes("username=" & WebUtility.UrlEncode(username) & "&password=" & WebUtility.UrlEncode(password))
             ' SendRequest returns the exception message on a WebException, so an error status
             ' appears in that text, which is what the 400/401 check looks for.
             Dim response As String = SendRequest(uri, DataBytes, "application/x-www-form-urlencoded", "POST")
@@ -282,7 +282,7 @@ Public Class Server
 
             AuthToken = GetToken(fieldsite, username, password)
             If AuthToken = "" Then
-                Return False
+                Return ""
             End If
 
             'Add authentications to the file download request.
@@ -306,12 +306,11 @@ Public Class Server
                 '-- Create a receive buffer (2 MB in size)
                 aBytes = New [Byte](2097152) {}
                 ' Upper bound 2097152 gives 2,097,153 bytes; reads fill it at rising offsets until
-                ' the stream ends or the buffer is full, and only the bytes read are written.
+                ' the stream ends, a full buffer doubling in size, and only the bytes read are written.
                 Dim nBytesToRead As Integer = CInt(aBytes.Length)
 
-                '-- Keep looping around while there is still more data to read back from the server
-                '-- and that we haven't yet filled or receive buffer (which would happen if the remote 
-                '-- file is larger than 2MB in size)
+                '-- Keep looping around while there is still more data to read back from the server;
+                '-- the receive buffer grows when it is full (a remote file larger than 2MB in size)
                 nBytesRead = 0
                 frmSynchronize.txtStatus.Text = "Downloading..."
                 While nBytesToRead > 0
@@ -325,6 +324,10 @@ Public Class Server
 
                     nBytesRead += n
                     nBytesToRead -= n
+                    If nBytesToRead = 0 Then
+                        ReDim Preserve aBytes(aBytes.Length * 2 - 1)
+                        nBytesToRead = aBytes.Length - nBytesRead
+                    End If
                 End While
 
                 '-- Write the receive buffer out to our file stream

@@ -88,16 +88,16 @@ Public Class frmSyncFilter
         If clsServer.FileDownload(strUrl, strDownloadFile, frmSynchronize.strFieldSite, frmSynchronize.strUserName, frmSynchronize.strPassword) = strDownloadFile Then
             frmSynchronize.txtStatus.Text = "Download complete!"
             frmSynchronize.txtStatus.ForeColor = Color.Green
+
+            frmSynchronize.txtStatus.Text = "Importing Data..."
+            frmSynchronize.pBarDownload.Value = 0
+            frmSynchronize.pBarDownload.Visible = True
+            frmSynchronize.txtStatus.ForeColor = Color.Black
+            frmSynchronize.ImportData(strDownloadFile)
         Else
             frmSynchronize.txtStatus.Text = "Download failed!"
             frmSynchronize.txtStatus.ForeColor = Color.Red
         End If
-
-        frmSynchronize.txtStatus.Text = "Importing Data..."
-        frmSynchronize.pBarDownload.Value = 0
-        frmSynchronize.pBarDownload.Visible = True
-        frmSynchronize.txtStatus.ForeColor = Color.Black
-        frmSynchronize.ImportData(strDownloadFile)
 
         frmSynchronize.pBarDownload.Visible = False
         frmSynchronize.btnDownload.Enabled = True
@@ -119,18 +119,18 @@ Public Class frmSyncFilter
             ElseIf chkBoxDateFilter.Checked = False Then
                 strOrderByDate = ""
             End If
-            Dim strCartType As String = "&cart_type=" & cboCartType.Text
-            Dim strCartSize As String = "&cart_size=" & cboCartSize.Text
+            Dim strCartType As String = "&cart_type=" & Uri.EscapeDataString(cboCartType.Text)
+            Dim strCartSize As String = "&cart_size=" & Uri.EscapeDataString(cboCartSize.Text)
 
-            Dim strRoute As String = "&route=" & cboRoute.Text
-            Dim strRouteDay As String = "&route_day=" & cboRouteDay.Text
+            Dim strRoute As String = "&route=" & Uri.EscapeDataString(cboRoute.Text)
+            Dim strRouteDay As String = "&route_day=" & Uri.EscapeDataString(cboRouteDay.Text)
             Dim strRouteType As String
             ' A raw "&" would split the query string, so this value has its "&" encoded as %26 and
-            ' its spaces as "+". Other combo text is appended as typed.
+            ' its spaces as "+". Other combo text is escaped the same way (spaces as %20).
             If cboRouteType.Text = "Yard & Organic" Then
                 strRouteType = "&route_type=" & "Yard+%26+Organic"
             Else
-                strRouteType = "&route_type=" & cboRouteType.Text
+                strRouteType = "&route_type=" & Uri.EscapeDataString(cboRouteType.Text)
             End If
             Dim count As Integer = 0
             If chkBoxOpen.Checked = True Then
@@ -180,19 +180,21 @@ Public Class frmSyncFilter
             If clsServer.FileDownload(strUrl, strDownloadFile, frmSynchronize.strFieldSite, frmSynchronize.strUserName, frmSynchronize.strPassword) = strDownloadFile Then
                 frmSynchronize.txtStatus.Text = "Download complete!"
                 frmSynchronize.txtStatus.ForeColor = Color.Green
+
+                frmSynchronize.txtStatus.Text = "Importing Data..."
+                frmSynchronize.pBarDownload.Value = 0
+                frmSynchronize.pBarDownload.Visible = True
+                frmSynchronize.txtStatus.ForeColor = Color.Black
+                frmSynchronize.ImportData(strDownloadFile)
             Else
                 frmSynchronize.txtStatus.Text = "Download failed!"
                 frmSynchronize.txtStatus.ForeColor = Color.Red
             End If
-
-            frmSynchronize.txtStatus.Text = "Importing Data..."
-            frmSynchronize.pBarDownload.Value = 0
-            frmSynchronize.pBarDownload.Visible = True
-            frmSynchronize.txtStatus.ForeColor = Color.Black
-            frmSynchronize.ImportData(strDownloadFile)
         Catch ex As Exception
             Dim logger As New ErrorLogger
             logger.save_error("Ticket Filter URL setup error: " & ex.Message)
+            frmSynchronize.txtStatus.Text = "Download failed!"
+            frmSynchronize.txtStatus.ForeColor = Color.Red
         End Try
 
         frmSynchronize.pBarDownload.Visible = False

@@ -83,7 +83,7 @@ Public Class frmSynchronize
         InputPanel.Enabled = False
     End Sub
     Private Sub txtFieldSite_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtFieldSite.TextChanged
-        If txtFieldSite.Text <> "" And txtFieldSite.Text <> strFieldSite Then
+        If txtFieldSite.Text <> strFieldSite Then
             strFieldSite = txtFieldSite.Text.TrimEnd(" "c)
         End If
     End Sub
@@ -94,7 +94,7 @@ Public Class frmSynchronize
         InputPanel.Enabled = False
     End Sub
     Private Sub txtUserName_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtUserName.TextChanged
-        If txtUserName.Text <> "" And txtUserName.Text <> strUserName Then
+        If txtUserName.Text <> strUserName Then
             strUserName = txtUserName.Text.TrimEnd(" "c)
         End If
     End Sub
@@ -105,7 +105,7 @@ Public Class frmSynchronize
         InputPanel.Enabled = False
     End Sub
     Private Sub txtPassword_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtPassword.TextChanged
-        If txtPassword.Text <> "" And txtPassword.Text <> strPassword Then
+        If txtPassword.Text <> strPassword Then
             strPassword = txtPassword.Text.TrimEnd(" "c)
         End If
     End Sub
@@ -199,6 +199,7 @@ Public Class frmSynchronize
             Dim strExportLine As String = ""
             Dim nCount As Integer = 0
             Dim dt As New DataTable
+            Dim fsOutput As System.IO.StreamWriter = Nothing
 
             Try
 
@@ -213,7 +214,7 @@ Public Class frmSynchronize
 
 
                 Dim strFileName As String = EXPORT_FILE & Date.Now.ToString("MMddyyHHmmss") & "_" & frmMain.strComputerName & ".csv"
-                Dim fsOutput As System.IO.StreamWriter = System.IO.File.AppendText(strFileName)
+                fsOutput = System.IO.File.AppendText(strFileName)
 
                 ' write the header line
                 fsOutput.WriteLine("SystemID,StreetName,HouseNumber,UnitNumber,ServiceType,RFID,ContainerSize,ContainerType,TicketStatus,DateTime,UserName,Latitude,Longitude,BrokenComponent,Comments")
@@ -224,21 +225,21 @@ Public Class frmSynchronize
                 For Each dr As DataRow In dt.Rows
                     Dim dt_DateTime As DateTime = CDate(dr(12))
 
-                    strExportLine = dr(11).ToString() & ","
-                    strExportLine = strExportLine & dr(0).ToString() & ","
-                    strExportLine = strExportLine & dr(1).ToString() & ","
-                    strExportLine = strExportLine & dr(14).ToString() & ","
-                    strExportLine = strExportLine & dr(10).ToString() & ","
-                    strExportLine = strExportLine & dr(4).ToString() & ","
-                    strExportLine = strExportLine & dr(2).ToString() & ","
-                    strExportLine = strExportLine & dr(3).ToString() & ","
-                    strExportLine = strExportLine & dr(9).ToString() & ","
+                    strExportLine = CsvField(dr(11).ToString()) & ","
+                    strExportLine = strExportLine & CsvField(dr(0).ToString()) & ","
+                    strExportLine = strExportLine & CsvField(dr(1).ToString()) & ","
+                    strExportLine = strExportLine & CsvField(dr(14).ToString()) & ","
+                    strExportLine = strExportLine & CsvField(dr(10).ToString()) & ","
+                    strExportLine = strExportLine & CsvField(dr(4).ToString()) & ","
+                    strExportLine = strExportLine & CsvField(dr(2).ToString()) & ","
+                    strExportLine = strExportLine & CsvField(dr(3).ToString()) & ","
+                    strExportLine = strExportLine & CsvField(dr(9).ToString()) & ","
                     strExportLine = strExportLine & dt_DateTime.ToString("MM/dd/yyyy HH:mm:ss") & ","
-                    strExportLine = strExportLine & dr(13).ToString() & ","
-                    strExportLine = strExportLine & dr(5).ToString() & ","
-                    strExportLine = strExportLine & dr(6).ToString() & ","
-                    strExportLine = strExportLine & dr(7).ToString() & ","
-                    strExportLine = strExportLine & dr(8).ToString()
+                    strExportLine = strExportLine & CsvField(dr(13).ToString()) & ","
+                    strExportLine = strExportLine & CsvField(dr(5).ToString()) & ","
+                    strExportLine = strExportLine & CsvField(dr(6).ToString()) & ","
+                    strExportLine = strExportLine & CsvField(dr(7).ToString()) & ","
+                    strExportLine = strExportLine & CsvField(dr(8).ToString())
 
                     If i = nCount Then
                         fsOutput.Write(strExportLine)
@@ -255,6 +256,7 @@ Public Class frmSynchronize
 
             Catch ex As Exception
                 Dim clsLogError As New ErrorLogger()
+                If fsOutput IsNot Nothing Then fsOutput.Close()
                 clsLogError.save_error("Error, unable to Export Data" & Chr(13) & Chr(10) & ex.ToString())
                 txtStatus.Text = "Export Failed!"
             End Try
@@ -270,6 +272,13 @@ Public Class frmSynchronize
 
             dtInventory = frmMain.clsDatabase.QueryAllTagsInventory()
             nCount = dtInventory.Rows.Count() - 1
+
+            If nCount < 0 Then
+                txtStatus.Text = "No data to Export!"
+                txtStatus.ForeColor = Color.Black
+                Return strExportFile
+            End If
+
             Dim x As Integer = nCount
             Dim tickettemp() As String
             Dim strhouse As String = ""
@@ -298,6 +307,8 @@ Public Class frmSynchronize
                 Else
 
                     tickettemp = dr(4).ToString().Split("-")
+                    ' A location that is not house-street-unit (e.g. "Depot") leaves the missing parts empty
+                    ReDim Preserve tickettemp(2)
 
                     strhouse = tickettemp(0)
                     strstreet = tickettemp(1)
@@ -342,6 +353,11 @@ Public Class frmSynchronize
         Else
             Return Nothing
         End If
+    End Function
+    ''' <summary>A CSV field as written: quoted, its quotes doubled, when it holds a comma, a quote or a line break.</summary>
+    Private Function CsvField(ByVal value As String) As String
+        If value.IndexOfAny(New Char() {","c, """"c, Chr(13), Chr(10)}) < 0 Then Return value
+        Return """" & value.Replace("""", """""") & """"
     End Function
     Public Sub ImportData(ByVal importfilepath As String)
         Dim strqueryreturn As String = ""
@@ -394,6 +410,7 @@ Public Class frmSynchronize
                         If (frmMain.clsDatabase.BulkInsertRouteData(dtImportData) = False) Then
                             Dim clsLogError As New ErrorLogger()
                             clsLogError.save_error("Error inserting data into the database")
+                            objStreamReader.Close()
                             Exit Sub
                         Else
                             'Clear out the table for the next Bulk insert
@@ -417,6 +434,7 @@ Public Class frmSynchronize
                         Chr(13) & Chr(10) & _
                         "Import line:" & " " & str)
                         txtStatus.Text = "Import Failed!"
+                        objStreamReader.Close()
                         System.IO.File.Delete(importfilepath)
                         Exit Sub
 
@@ -470,6 +488,8 @@ Public Class frmSynchronize
             If (frmMain.clsDatabase.BulkInsertRouteData(dtImportData) = False) Then
                 Dim clsLogError As New ErrorLogger()
                 clsLogError.save_error("Error inserting data into the database")
+                txtStatus.Text = "Import Failed!"
+                Exit Sub
             End If
 
             'This file is no longer needed, remove from directory

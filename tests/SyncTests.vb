@@ -13,10 +13,12 @@ Public Class WebServiceFixture
         Start()
     End Sub
 
-    Public Sub Start()
+    ''' <summary>Starts the stand-in over its own data folder, or over data when given.</summary>
+    Public Sub Start(Optional data As String = Nothing)
         Dim exe As String = Path.GetFullPath(Path.Combine(RunningProgram.ExeFolder, "../../../../stubs/WebService/bin/Debug/net48/WebService.exe"))
         Dim port As String = New Uri(Configuration.ConfigurationManager.AppSettings("ServerAddress")).Port
-        service = Process.Start(New ProcessStartInfo("mono", $"""{exe}"" --port {port} --uploads ""{Uploads}""") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        Dim dataArgument As String = If(data Is Nothing, "", $" --data ""{data}""")
+        service = Process.Start(New ProcessStartInfo("mono", $"""{exe}"" --port {port} --uploads ""{Uploads}""{dataArgument}") With {.UseShellExecute = False, .RedirectStandardOutput = True})
         Assert.Contains("listens", service.StandardOutput.ReadLine())
         service.StandardOutput.BaseStream.CopyToAsync(Stream.Null) ' its request log
     End Sub
@@ -70,6 +72,24 @@ Public Class SyncTests
         Return app.OnUi(Function() Application.OpenForms.OfType(Of frmSyncFilter).Last())
     End Function
 
+    ''' <summary>Runs body with the stand-in restarted over a copy of its data that edit has changed, then restarts it over its own.</summary>
+    Private Sub WithData(edit As Action(Of String), body As Action)
+        Dim data As String = service.Uploads & "-data"
+        Directory.CreateDirectory(data)
+        For Each file As String In Directory.GetFiles(Path.Combine(RunningProgram.ExeFolder, "../../../../stubs/WebService/data"))
+            IO.File.Copy(file, Path.Combine(data, Path.GetFileName(file)), True)
+        Next
+        edit(data)
+        service.Stop()
+        service.Start(data)
+        Try
+            body()
+        Finally
+            service.Stop()
+            service.Start()
+        End Try
+    End Sub
+
     <Fact>
     Public Sub OpeningTheSyncScreenChecksTheConnection()
         Using app As New RunningProgram()
@@ -103,6 +123,19 @@ Public Class SyncTests
             Assert.Matches("^northfield\|driver1\|Cart2024\|[0-9a-f]{40}$", Settings())
             app.Act(Sub() sync.btnClose.PerformClick())
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub APasswordWithSignsLogsIn()
+        WithData(Sub(data) IO.File.WriteAllText(Path.Combine(data, "users.csv"), IO.File.ReadAllText(Path.Combine(data, "users.csv")).Replace("driver1,Cart2024,", "driver1,Cart&Go+5%,")),
+                 Sub()
+                     Using app As New RunningProgram()
+                         Dim sync As frmSynchronize = OpenSync(app, app.Main.mnuSyncTickets)
+                         LogIn(app, sync, "Cart&Go+5%")
+                         Assert.Equal({"Northfield"}, app.OnUi(Function() sync.lstboxSiteList.Items.Cast(Of String).ToArray()))
+                         app.Act(Sub() sync.btnClose.PerformClick())
+                     End Using
+                 End Sub)
     End Sub
 
     <Fact>
@@ -152,6 +185,42 @@ Public Class SyncTests
     End Sub
 
     <Fact>
+    Public Sub ADownloadOfMoreThanTwoMegabytesIsWrittenWhole()
+        WithData(Sub(data) IO.File.AppendAllLines(Path.Combine(data, "tickets.csv"),
+                     Enumerable.Range(1, 32000).Select(Function(i) $"northfield,{300000 + i},Birch {i \ 200} Rd,{i Mod 200 + 1},,DEL,E2801160200000000{i:D7},96,Trash,OPEN,N101,2024-03-04")),
+                 Sub()
+                     Using app As New RunningProgram()
+                         ' the download's own call, as the filter screen makes it: importing 32,014 tickets takes minutes here
+                         Dim file As String = Path.Combine(app.Folder, "Import.csv")
+                         Dim url As String = "https://northfield.tickets.example/api/ticket/list/?format=csv"
+                         Assert.Equal(file, app.OnUi(Function() New Server().FileDownload(url, file, "northfield", "driver1", "Cart2024")))
+                         Dim lines As String() = IO.File.ReadAllLines(file)
+                         Assert.Equal(32015, lines.Length)
+                         Assert.Equal("332000,Birch 160 Rd,1,,DEL,E28011602000000000032000,96,Trash,OPEN", lines.Last())
+                     End Using
+                 End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub AFailedDownloadImportsNothing()
+        Using app As New RunningProgram()
+            Dim sync As frmSynchronize = LoggedIn(app)
+            app.Act(Sub() sync.btnClose.PerformClick())
+            RunningProgram.Query("UPDATE Settings SET Password = 'Old2023'") ' the password changed since the log-in
+            sync = OpenSync(app, app.Main.mnuSyncTickets)
+            Dim filter As frmSyncFilter = OpenFilter(app, sync)
+            app.Act(Sub() filter.btnPnlDownload.PerformClick())
+            app.Reply("Username or password was not accepted.", "OK")
+            Assert.Equal("Download failed!", app.OnUi(Function() sync.txtStatus.Text))
+            filter = OpenFilter(app, sync)
+            app.Act(Sub() filter.btnMainDownload.PerformClick())
+            app.Reply("Username or password was not accepted.", "OK")
+            Assert.Equal("Download failed!", app.OnUi(Function() sync.txtStatus.Text))
+            app.Act(Sub() sync.btnClose.PerformClick())
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub AdvancedFilterDownloadsOnlyTheMatchingTickets()
         Using app As New RunningProgram()
             Dim sync As frmSynchronize = LoggedIn(app)
@@ -179,7 +248,7 @@ Public Class SyncTests
 
     Private Const Transactions As String =
         "INSERT INTO Transactions (Street, Address, ContainerSize, AddressType, RFID, Latitude, Longitude, BrokenComponent, BrokenComments, Status, ServiceType, SystemID, DateTime, UserName, Suffix, RouteID, CustomerTixID) VALUES " &
-        "('Maple Ave','101','96','Trash','E28011602000000000000A01','','','','','COMPLETED','DEL','100001','2026-12-01 09:30:00','driver1','',1,'')," &
+        "('Maple Ave','101','96','Trash','E28011602000000000000A01','','','','Lid cracked, left at curb','COMPLETED','DEL','100001','2026-12-01 09:30:00','driver1','',1,'')," &
         "('Oak St','12','96','Recycle','E28011602000000000000A05','','','','','COMPLETED','DEL','100005','2026-12-01 09:45:00','driver1','',5,'');"
 
     <Fact>
@@ -189,6 +258,7 @@ Public Class SyncTests
             app.Act(Sub() sync.btnUpload.PerformClick())
             Assert.Equal("Upload Complete!", app.OnUi(Function() sync.txtStatus.Text))
             Dim stored As String() = IO.File.ReadAllLines(Directory.GetFiles(Path.Combine(service.Uploads, "northfield", "Tickets")).Single())
+            Assert.Equal("100001,Maple Ave,101,,DEL,E28011602000000000000A01,96,Trash,COMPLETED,12/01/2026 09:30:00,driver1,,,,""Lid cracked, left at curb""", stored(1))
             Assert.Equal("100005,Oak St,12,,DEL,E28011602000000000000A05,96,Recycle,COMPLETED,12/01/2026 09:45:00,driver1,,,,", stored.Last())
             Assert.Equal(3, stored.Length)
             Assert.Equal("0", RunningProgram.Query("SELECT COUNT(*) FROM Transactions"))
@@ -207,7 +277,7 @@ Public Class SyncTests
 
     <Fact>
     Public Sub UploadCartInventoryStoresItThenOffersToClearIt()
-        Dim inventory As String = "INSERT INTO Inventory VALUES ('E2801160200000000000C001','Inventory','96','Trash','NA','12/01/2026'),('E2801160200000000000C002','Delivered','64','Recycle','12-Oak St-','12/01/2026');"
+        Dim inventory As String = "INSERT INTO Inventory VALUES ('E2801160200000000000C001','Inventory','96','Trash','NA','12/01/2026'),('E2801160200000000000C003','Inventory','96','Trash','Depot','12/01/2026'),('E2801160200000000000C002','Delivered','64','Recycle','12-Oak St-','12/01/2026');"
         Using app As New RunningProgram(inventory)
             Dim sync As frmSynchronize = LoggedIn(app, app.Main.mnuUpCartsInv)
             Assert.Equal("Upload Cart Inventory", app.OnUi(Function() sync.btnUpload.Text))
@@ -215,6 +285,7 @@ Public Class SyncTests
             app.Reply("Do you want to clear the Scanned cart Inventory from the database?", "Yes")
             Assert.Equal("Upload Complete!", app.OnUi(Function() sync.txtStatus.Text))
             Dim stored As String() = IO.File.ReadAllLines(Directory.GetFiles(Path.Combine(service.Uploads, "northfield", "Carts")).Single())
+            Assert.Equal("E2801160200000000000C003,000000C003,96,Trash," & Date.Now.ToString("MM/dd/yyyy") & ",Inventory,Depot,,,12/01/2026", stored(2))
             Assert.Equal("E2801160200000000000C002,000000C002,64,Recycle," & Date.Now.ToString("MM/dd/yyyy") & ",Delivered,12,Oak St,,12/01/2026", stored.Last())
             RunningProgram.WaitUntil(Function() RunningProgram.Query("SELECT COUNT(*) FROM Inventory") = "0")
             app.Act(Sub() sync.btnClose.PerformClick())
@@ -264,6 +335,7 @@ Public Class SyncTests
                     End Sub)
             app.Reply("Ticket Filter URL setup error", "OK")
             RunningProgram.WaitUntil(Function() filter.IsDisposed)
+            Assert.Equal("Download failed!", app.OnUi(Function() sync.txtStatus.Text))
             ' a list of the header line only counts no tickets
             filter = OpenFilter(app, sync)
             app.Act(Sub()
