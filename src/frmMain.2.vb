@@ -257,11 +257,12 @@ Partial Public Class frmMain
             If objtimespan.Days > 30 Then fi.Delete()
         Next
         Exit Sub
-' Any failure in this method is logged and the remaining steps are skipped, including later folder
-' creation and cleanup.
+' Any failure in this method is logged, then the steps after the failed one still run, so the
+' settings, folders and cleanup are not skipped.
 errorhandler:
         Dim errLog As New ErrorLogger
         errLog.save_error("frmMain_Load Error: " & Err.Number & Err.Description & Err.Erl)
+        Resume Next
 
     End Sub
 
@@ -378,6 +379,12 @@ errorhandler:
             records = clsDatabase.QueryByRFIDTransactions(strReturnedRFIDTag)
 
             If strSelectedServiceType.ToUpper = SERVICE_TYPE_DELIVERY Then
+                ' An address already serviced is refused before a cart delivered elsewhere is moved.
+                If strSelectedDeliveryStatus = DELIVERY_COMPLETED Then
+                    MsgBox("Address already serviced.")
+                    StatusBar.Text = "Address Already Serviced!"
+                    Exit Sub
+                End If
                 ' On Yes, the previous address is put back in route data as not completed and its
                 ' transaction is deleted, so the cart is recorded at only one address.
                 If records.Length >= 1 Then
@@ -393,11 +400,6 @@ errorhandler:
 
                 End If
 
-                If strSelectedDeliveryStatus = DELIVERY_COMPLETED Then
-                    MsgBox("Address already serviced.")
-                    StatusBar.Text = "Address Already Serviced!"
-                    Exit Sub
-                End If
                 InsertTransactionRecord()
 
                 StatusBar.Text = "Ready for next scan."

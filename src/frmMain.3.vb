@@ -56,6 +56,8 @@ Partial Public Class frmMain
                             MsgBox("Delivery Status: Completed!" & vbCrLf & "RFID: Unavailable")
                         End If
                     Catch ex As Exception
+                        ' The outer Catch logs and reports the failed lookup.
+                        Throw
                     End Try
                 End If
             End If

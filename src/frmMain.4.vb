@@ -283,9 +283,12 @@ Partial Public Class frmMain
 
     ''' <summary>
     ''' The timer's interval sets how long a trigger read lasts. The reader is stopped before the
-    ''' tags are counted, and the timer is disabled at the end so each press is handled once.
+    ''' tags are counted, and the timer is disabled first so each press is handled once, even while
+    ''' a message box of this tick is up.
     ''' </summary>
     Private Sub tmrReadTags_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles tmrReadTags.Tick
+        'Disable the timer
+        Me.tmrReadTags.Enabled = False
         If bIntermecDevice Then
             'Stop Reading Tag
             Me.RFIDReader.StopReadingTags()
@@ -302,8 +305,6 @@ Partial Public Class frmMain
         If bAuditModeEnabled And strReturnedRFIDTag <> "" Then
             AuditMode()
         End If
-        'Disable the timer
-        Me.tmrReadTags.Enabled = False
     End Sub
 
     Private Sub tmrReadInventory_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles tmrReadInventory.Tick

@@ -238,6 +238,18 @@ Partial Public Class frmMain
     End Sub
 
     ''' <summary>
+    ''' One field of a comma-separated export line. A value holding a comma, a quote or a line
+    ''' break is put in quotes, with its quotes doubled, so it stays one field.
+    ''' </summary>
+    Private Function CsvField(ByVal value As Object) As String
+        Dim str As String = value.ToString
+        If str.IndexOfAny(New Char() {","c, """"c, ControlChars.Cr, ControlChars.Lf}) >= 0 Then
+            Return """" & str.Replace("""", """""") & """"
+        End If
+        Return str
+    End Function
+
+    ''' <summary>
     ''' Every output file is opened with AppendText and named with the current time to the second
     ''' plus the device name. Two exports of one kind in the same second append to one file.
     ''' </summary>
@@ -253,6 +265,8 @@ Partial Public Class frmMain
         Dim Records As Integer
         Dim iLastRecord As Integer
         Dim str As String = ""
+        ' Submit is hidden during the export and shown again after it only if it was shown before.
+        Dim bSubmitVisible As Boolean = picBoxSubmit.Visible
 
         ' make sure and set the status bar to exporting data status
         StatusBar.Text = "Exporting..."
@@ -311,7 +325,7 @@ Partial Public Class frmMain
                         ' in step with the header above. Item 11 goes first, then 0, 1, 14, 10, 4,
                         ' 2, 3, 9, 12, 13, 5, 6, 7, 8.
                         str = dr.Item(11).ToString & ","
-                        str = str & dr.Item(0).ToString & ","
+                        str = str & CsvField(dr.Item(0)) & ","
                         str = str & dr.Item(1).ToString & ","
                         str = str & dr.Item(14).ToString & ","
                         str = str & dr.Item(10).ToString & ","
@@ -327,7 +341,7 @@ Partial Public Class frmMain
                         str = str & dr.Item(5).ToString & ","
                         str = str & dr.Item(6).ToString & ","
                         str = str & dr.Item(7).ToString & ","
-                        str = str & dr.Item(8).ToString
+                        str = str & CsvField(dr.Item(8))
 
                         ' only write the line with a carriage return (if not the last line)
                         If iCounter <> iLastRecord Then
@@ -371,7 +385,7 @@ Partial Public Class frmMain
                         ' Column 16, the customer ticket ID, is the only addition to the plain CSV
                         ' layout and sits second.
                         str = str & dr.Item(16).ToString & ","
-                        str = str & dr.Item(0).ToString & ","
+                        str = str & CsvField(dr.Item(0)) & ","
                         str = str & dr.Item(1).ToString & ","
                         str = str & dr.Item(14).ToString & ","
                         str = str & dr.Item(10).ToString & ","
@@ -384,7 +398,7 @@ Partial Public Class frmMain
                         str = str & dr.Item(5).ToString & ","
                         str = str & dr.Item(6).ToString & ","
                         str = str & dr.Item(7).ToString & ","
-                        str = str & dr.Item(8).ToString
+                        str = str & CsvField(dr.Item(8))
 
                         ' only write the line with a carriage return (if not the last line)
                         If iCounter <> iLastRecord Then
@@ -425,7 +439,7 @@ Partial Public Class frmMain
                         Dim dtDateTime As DateTime
                         dtDateTime = CDate(dr.Item(12))
                         str = dr.Item(11).ToString & ","
-                        str = str & dr.Item(0).ToString & ","
+                        str = str & CsvField(dr.Item(0)) & ","
                         str = str & dr.Item(1).ToString & ","
                         str = str & dr.Item(14).ToString & ","
                         str = str & dr.Item(10).ToString & ","
@@ -440,7 +454,7 @@ Partial Public Class frmMain
                         str = str & dr.Item(5).ToString & ","
                         str = str & dr.Item(6).ToString & ","
                         str = str & dr.Item(7).ToString & ","
-                        str = str & dr.Item(8).ToString
+                        str = str & CsvField(dr.Item(8))
                         If iCounter <> iLastRecord Then
                             objWriter.WriteLine(str)
                         Else
@@ -595,13 +609,13 @@ Partial Public Class frmMain
                         Dim dtDateTime As DateTime
                         dtDateTime = CDate(dr.Item(12))
                         ' only put the data to file if there is latitude data
-                        If dr.Item(5).ToString <> "" Then
-                            ' Only an empty latitude skips a row. Skipped rows still advance the
-                            ' counter and progress bar.
+                        If dr.Item(5).ToString.Replace("No Fix", "") <> "" Then
+                            ' An empty latitude or the "No Fix" marker skips a row. Skipped rows
+                            ' still advance the counter and progress bar.
                             objWriter.WriteLine(vbTab & vbTab & "<Placemark>")
                             ' The placemark name is house number, unit and street, so 12, B and
                             ' Main give "12B Main".
-                            objWriter.WriteLine(vbTab & vbTab & vbTab & "<name>" & dr.Item(1).ToString & dr.Item(14).ToString & " " & dr.Item(0).ToString & "</name>")
+                            objWriter.WriteLine(vbTab & vbTab & vbTab & "<name>" & System.Security.SecurityElement.Escape(dr.Item(1).ToString & dr.Item(14).ToString & " " & dr.Item(0).ToString) & "</name>")
                             ' The stored time is written as is with a Z suffix. No time-zone
                             ' conversion is done here.
                             objWriter.WriteLine(vbTab & vbTab & vbTab & "<TimeStamp>" & _
@@ -739,6 +753,7 @@ Partial Public Class frmMain
             End Select
 
             ' enable the buttons after the export is complete
+            picBoxSubmit.Visible = bSubmitVisible
             picBoxUnsuccessful.Visible = True
             picBoxInquiry.Visible = True
 
@@ -762,11 +777,15 @@ Partial Public Class frmMain
                 End If
             End If
         Catch ex As Exception
-            ' Any exception during export lands here. It is logged, and only the status bar shows
-            ' the failure.
+            ' Any exception during export lands here. It is logged, the status bar shows the
+            ' failure, and the buttons and progress bar are put back as after an export.
             Dim obj As New ErrorLogger
             obj.save_error("Error, unable to Export Data" + vbCrLf + ex.ToString)
             StatusBar.Text = "Export Failed!"
+            picBoxSubmit.Visible = bSubmitVisible
+            picBoxUnsuccessful.Visible = True
+            picBoxInquiry.Visible = True
+            ProgressBar.Visible = False
         End Try
 
 

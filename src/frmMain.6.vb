@@ -85,6 +85,11 @@ Partial Public Class frmMain
         Dim dr As DataRow
         Dim str() As String
         Dim strFile As String
+        ' Kept outside the Try so every way out of it can close the merge files and restore the
+        ' buttons.
+        Dim OutputFileStream As StreamWriter = Nothing
+        Dim inputAllFileStream As StreamReader = Nothing
+        Dim bSubmitVisible As Boolean = picBoxSubmit.Visible
 
         Try
 
@@ -100,7 +105,7 @@ Partial Public Class frmMain
             Dim sOutputFilePath As String = IMPORT_FOLDER & "OutputFile.txt"
             ' Opening the writer overwrites any OutputFile.txt left from an earlier run. The
             ' folder listings above were taken first, so such a file can still appear in TxtFiles.
-            Dim OutputFileStream As New StreamWriter(sOutputFilePath)
+            OutputFileStream = New StreamWriter(sOutputFilePath)
             OutputFileStream.WriteLine("SystemID,StreetName,HouseNumber,UnitNumber,ServiceType,RFID,CartSize,CartType,TicketStatus,CustomerTixID")
 
             Dim iTotalLines As Integer = 0
@@ -184,7 +189,7 @@ Partial Public Class frmMain
             ProgressBar.Maximum = iTotalLines
             Dim dt As DataTable = CreateRouteDataTable()
 
-            Dim inputAllFileStream As New StreamReader(IMPORT_FOLDER & "OutputFile.txt")
+            inputAllFileStream = New StreamReader(IMPORT_FOLDER & "OutputFile.txt")
             str = New String(8) {}
             Dim i As Integer = 0
 
@@ -226,6 +231,7 @@ Partial Public Class frmMain
                                              vbCrLf & vbCrLf & "Current file has " & str.Length & " field(s) of data" & vbCrLf & vbCrLf & _
                                              "Import line: " & strBadLine)
                         StatusBar.Text = "Import Failed!"
+                        inputAllFileStream.Close()
                         System.IO.File.Delete(IMPORT_FOLDER & "OutputFile.txt")
 
                         Exit Try
@@ -287,14 +293,17 @@ Partial Public Class frmMain
             StatusBar.Text = "Inserting Import Data..."
 
             ' A failed insert is reported but the method goes on, so the indexes are rebuilt and
-            ' the streets refreshed either way.
+            ' the streets refreshed either way. The merged file, by now the only copy of the lines,
+            ' is deleted only after they are in.
             If Not clsDatabase.BulkInsertRouteData(dt) Then
 
                 MsgBox("Error inserting data into the database")
 
-            End If
+            Else
 
-            System.IO.File.Delete(IMPORT_FOLDER & "OutputFile.txt")
+                System.IO.File.Delete(IMPORT_FOLDER & "OutputFile.txt")
+
+            End If
 
             StatusBar.Text = "Creating Indexes..."
             ProgressBar.Value = 0
@@ -397,9 +406,12 @@ Partial Public Class frmMain
         End Try
 
 ' Reached on success, on Exit Try, on a failed batch insert and after a caught exception.
-' picBoxSubmit, hidden before parsing, is not shown again here.
+' picBoxSubmit, hidden before parsing, is shown again only if it was shown before.
 ExitImplementation:
 
+        If OutputFileStream IsNot Nothing Then OutputFileStream.Close()
+        If inputAllFileStream IsNot Nothing Then inputAllFileStream.Close()
+        picBoxSubmit.Visible = bSubmitVisible
         picBoxUnsuccessful.Visible = True
         picBoxInquiry.Visible = True
         picBoxComments.Visible = True
@@ -421,6 +433,11 @@ ExitImplementation:
         Dim dr As DataRow
         Dim str() As String
         Dim strFile As String
+        ' Kept outside the Try so every way out of it can close the merge files and restore the
+        ' buttons.
+        Dim OutputFileStream As StreamWriter = Nothing
+        Dim inputAllFileStream As StreamReader = Nothing
+        Dim bSubmitVisible As Boolean = picBoxSubmit.Visible
 
         Try
 
@@ -432,7 +449,7 @@ ExitImplementation:
             Dim TxtFiles As String() = Directory.GetFiles(IMPORT_FOLDER, "*.txt")
             Dim CsvFiles As String() = Directory.GetFiles(IMPORT_FOLDER, "*.csv")
             Dim sOutputFilePath As String = IMPORT_FOLDER & "OutputFile.txt"
-            Dim OutputFileStream As New StreamWriter(sOutputFilePath)
+            OutputFileStream = New StreamWriter(sOutputFilePath)
             OutputFileStream.WriteLine("SystemID,StreetName,HouseNumber,UnitNumber,ServiceType,RFID,CartSize,CartType,TicketStatus,CustomerTixID")
 
             Dim iTotalLines As Integer = 0
@@ -507,7 +524,7 @@ ExitImplementation:
             ProgressBar.Maximum = iTotalLines
             Dim dt As DataTable = CreateRouteDataTable()
 
-            Dim inputAllFileStream As New StreamReader(IMPORT_FOLDER & "OutputFile.txt")
+            inputAllFileStream = New StreamReader(IMPORT_FOLDER & "OutputFile.txt")
             str = New String(8) {}
             Dim i As Integer = 0
 
@@ -545,6 +562,7 @@ ExitImplementation:
                                              vbCrLf & vbCrLf & "Current file has " & str.Length & " field(s) of data" & vbCrLf & vbCrLf & _
                                              "Import line: " & strBadLine)
                         StatusBar.Text = "Import Failed!"
+                        inputAllFileStream.Close()
                         System.IO.File.Delete(IMPORT_FOLDER & "OutputFile.txt")
 
                         Exit Try
@@ -606,9 +624,11 @@ ExitImplementation:
 
                 MsgBox("Error inserting data into the database")
 
-            End If
+            Else
 
-            System.IO.File.Delete(IMPORT_FOLDER & "OutputFile.txt")
+                System.IO.File.Delete(IMPORT_FOLDER & "OutputFile.txt")
+
+            End If
 
             StatusBar.Text = "Creating Indexes..."
             ProgressBar.Value = 0
@@ -702,6 +722,9 @@ ExitImplementation:
 
 ExitImplementation:
 
+        If OutputFileStream IsNot Nothing Then OutputFileStream.Close()
+        If inputAllFileStream IsNot Nothing Then inputAllFileStream.Close()
+        picBoxSubmit.Visible = bSubmitVisible
         picBoxUnsuccessful.Visible = True
         picBoxInquiry.Visible = True
         picBoxComments.Visible = True
@@ -825,7 +848,8 @@ ExitImplementation:
 
         Finally
 
-            tableStyle.Dispose()
+            ' The style stays with the grid; only one left out of it is disposed.
+            If Not dgRouteData.TableStyles.Contains(tableStyle) Then tableStyle.Dispose()
             tableStyle = Nothing
 
         End Try

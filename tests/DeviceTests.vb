@@ -27,17 +27,18 @@ Public Class DeviceTests
                 End Sub)
     End Sub
 
-    ''' <summary>Trigger on the main screen; returns when the read has ended or a message is up.</summary>
+    ''' <summary>Trigger on the main screen; returns when the read timer's tick has run or a message of it is up.</summary>
     Friend Shared Sub Read(app As RunningProgram, ParamArray tags As String())
         IO.File.WriteAllLines(Path.Combine(app.Folder, "tags.txt"), tags)
         PressTrigger(app)
         RunningProgram.WaitUntil(Function() RunningProgram.Dialog() IsNot Nothing OrElse Not app.OnUi(Function() app.Main.tmrReadTags.Enabled))
+        app.WaitIdle()
     End Sub
 
-    ''' <summary>Answers the message that the read timer's tick put up, then waits for the tick to end (its last step stops the timer).</summary>
+    ''' <summary>Answers the message that the read timer's tick put up, then waits for the rest of the tick to run.</summary>
     Private Shared Sub ReplyToTick(app As RunningProgram, expected As String, button As String)
         app.Reply(expected, button)
-        RunningProgram.WaitUntil(Function() Not app.OnUi(Function() app.Main.tmrReadTags.Enabled))
+        app.WaitIdle()
     End Sub
 
     Friend Shared Sub SelectHouse(app As RunningProgram, house As String)
@@ -132,6 +133,23 @@ Public Class DeviceTests
             Assert.Equal("12", RunningProgram.Query("SELECT Address FROM Transactions"))
             Assert.Equal("COMPLETED" & vbLf & "OPEN", RunningProgram.Query("SELECT DeliveryStatus FROM RouteData WHERE House = '20' ORDER BY RouteID"))
             Assert.Equal("", RunningProgram.ErrorLog())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub DeliveryToAServicedAddressLeavesTheCartWhereItIs()
+        Dim done As String =
+            "INSERT INTO RouteData (Street, House, DeliveryStatus, SystemID, RFID, Suffix, ServiceType, CartSize, CartType, CustomerTixID) VALUES " &
+            "('Ash St','20','COMPLETED','S20','','','DEL','96','Trash','T20'),('Ash St','22','COMPLETED','S22','','','DEL','96','Trash','T22');" &
+            "INSERT INTO Transactions VALUES ('Ash St','20','96','Trash','" & TagC & "','','','','','COMPLETED','DEL','S20','2026-01-05 09:30:00','hh1','',5,'T20');"
+        Using app As New RunningProgram(Seed & done)
+            app.Click(app.Main.OptionsIncludeDeliveredAddresses)
+            SelectHouse(app, "22")
+            Read(app, TagC)
+            app.Tap(app.Main.picBoxSubmit)
+            app.Reply("Address already serviced.", "OK")
+            Assert.Equal("20", RunningProgram.Query("SELECT Address FROM Transactions"))
+            Assert.Equal("COMPLETED", RunningProgram.Query("SELECT group_concat(DeliveryStatus) FROM RouteData WHERE House = '20'"))
         End Using
     End Sub
 

@@ -14,6 +14,9 @@ Public Class ImportExportTests
         "INSERT INTO Settings (RFIDPower, GPSEnable, CartSizes, ServiceTypes, ReasonCodes, HouseColWidth, UnitColWidth, CartSizeColWidth, CartTypeColWidth, ServiceTypeColWidth, DeliveryStatusColWidth, RFIDColWidth, SystemIDColWidth, RouteIDColWidth, FieldSite, DisableCartSizeType, DisableAddService, EnableServiceCenter, MotorollaCOMPort, InventoryStatus, InventoryLocations, UserName, Password, Token) " &
         "VALUES (0,0,'96 Gallon,','Refuse,','Vacant Lot,',45,25,55,55,75,85,160,60,60,'',0,0,1,'COM7','Inventory,','NA,','','','');"
 
+    ' The database refuses new tickets, as a full storage card would.
+    Private Const Refuses As String = "CREATE TRIGGER Full BEFORE INSERT ON RouteData BEGIN SELECT RAISE(ABORT, 'database or disk is full'); END;"
+
     Private Shared Sub Drop(app As RunningProgram, name As String, ParamArray lines As String())
         IO.File.WriteAllLines(Path.Combine(app.Folder, "New Tickets", name), {Header}.Concat(lines))
     End Sub
@@ -21,6 +24,14 @@ Public Class ImportExportTests
     ''' <summary>The lines of the one file an export wrote.</summary>
     Private Shared Function Written(app As RunningProgram, pattern As String, Optional folder As String = "Completed Tickets") As String()
         Return IO.File.ReadAllLines(Directory.GetFiles(Path.Combine(app.Folder, folder), pattern).Single())
+    End Function
+
+    ''' <summary>The files the test process, and so the program, holds open.</summary>
+    Private Shared Function OpenFiles() As String
+        Dim p As New ProcessStartInfo("ls", "-l /proc/" & Process.GetCurrentProcess().Id & "/fd") With {.RedirectStandardOutput = True, .UseShellExecute = False}
+        Using proc As Process = Process.Start(p)
+            Return proc.StandardOutput.ReadToEnd()
+        End Using
     End Function
 
     Private Shared Function Export(app As RunningProgram, item As MenuItem, pattern As String) As String()
@@ -59,6 +70,21 @@ Public Class ImportExportTests
             Assert.Equal("0", RunningProgram.Query("SELECT COUNT(*) FROM RouteData"))
             Assert.Contains("Import line: 2,Elm St,5,B,", RunningProgram.ErrorLog())
             Assert.Empty(Directory.GetFiles(Path.Combine(app.Folder, "New Tickets")))
+            Assert.DoesNotContain(Path.Combine(app.Folder, "New Tickets", "OutputFile.txt"), OpenFiles())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ImportsKeepTheMergedLinesWhenTheDatabaseRefusesThem()
+        Using app As New RunningProgram(ServiceCenters & Refuses)
+            For Each item As MenuItem In {app.Main.FileImport, app.Main.FileImportCustomerTickets}
+                Drop(app, "a.csv", "1,Ash St,12,,DEL,,96,Refuse,OPEN," & item.Text)
+                app.Click(item)
+                app.Reply("BulkInsertRoutedata SQLCE Exception", "OK")
+                app.Reply("Error inserting data into the database", "OK")
+                Assert.Equal("1,Ash St,12,,DEL,,96,Refuse,OPEN," & item.Text, IO.File.ReadAllLines(Path.Combine(app.Folder, "New Tickets", "OutputFile.txt")).Last())
+            Next
+            Assert.Equal("0", RunningProgram.Query("SELECT COUNT(*) FROM RouteData"))
         End Using
     End Sub
 
@@ -72,11 +98,26 @@ Public Class ImportExportTests
     End Sub
 
     <Fact>
-    Public Sub ExportToExcel()
+    Public Sub ExportKeepsAReadTagReadyToSubmit()
         Using app As New RunningProgram(Transactions)
+            app.Act(Sub()
+                        app.Main.cboCartSize.SelectedIndex = 0
+                        app.Main.cboType.SelectedIndex = 0
+                    End Sub)
+            DeviceTests.Read(app, Tag1)
+            Assert.True(app.OnUi(Function() app.Main.picBoxSubmit.Visible))
+            Export(app, app.Main.FileExporttoText, "Export_*.txt")
+            Assert.True(app.OnUi(Function() app.Main.picBoxSubmit.Visible))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ExportToExcel()
+        Using app As New RunningProgram(Transactions.Replace("'cracked'", "'cracked, left side'"))
             Dim lines As String() = Export(app, app.Main.FileExporttoCSV, "Export_*.csv")
             Assert.Equal(3, lines.Length)
             Assert.Equal(Line1 & "=""" & Tag1 & """" & Line1End, lines(1))
+            Assert.EndsWith(",Lid,""cracked, left side""", lines(2))
         End Using
     End Sub
 
@@ -99,13 +140,15 @@ Public Class ImportExportTests
 
     <Fact>
     Public Sub ExportToGoogleEarthSkipsRowsWithoutLatitude()
-        Using app As New RunningProgram(Transactions)
+        Dim noFix As String = "INSERT INTO Transactions VALUES ('Oak Rd','7','96','Refuse','" & Tag1 & "','No Fix','No Fix','','','COMPLETED','DEL','S3','2026-03-04 11:00:00','driver1','',3,'');"
+        Using app As New RunningProgram(Transactions & noFix)
             app.Click(app.Main.FileExportToGoogleEarth)
-            app.Reply("There was 1 address without GPS information.", "OK")
+            app.Reply("There were 2 addresses without GPS information.", "OK")
             Dim kml As String = String.Join(vbLf, Written(app, "Export_*.kml"))
             Assert.Contains("<name>12B Ash St</name>", kml)
             Assert.Contains("<coordinates>-75.2,40.1,0</coordinates>", kml)
             Assert.DoesNotContain("Elm St", kml)
+            Assert.DoesNotContain("Oak Rd", kml)
             Assert.Equal("Export KML Complete! -> 1 records", app.OnUi(Function() app.Main.StatusBar.Text))
         End Using
     End Sub
@@ -133,6 +176,7 @@ Public Class ImportExportTests
             app.Click(app.Main.FileExportScannedInventory)
             app.Reply("Index was outside the bounds of the array.", "OK")
             Assert.Equal("Export Failed!", app.OnUi(Function() app.Main.StatusBar.Text))
+            Assert.Equal({True, True, False}, app.OnUi(Function() {app.Main.picBoxUnsuccessful.Visible, app.Main.picBoxInquiry.Visible, app.Main.ProgressBar.Visible}))
             Assert.Equal("1", RunningProgram.Query("SELECT COUNT(*) FROM Inventory"))
         End Using
     End Sub
@@ -144,6 +188,17 @@ Public Class ImportExportTests
             Drop(app, "c.csv", ",Ash St,12,,DEL,,96,Refuse,,C100", "5,Elm St,3,,DEL,,96,Refuse,REQUESTED,C101")
             app.Click(app.Main.FileImportCustomerTickets)
             Assert.Equal("ADHOC|Ash St|OPEN|C100" & vbLf & "5|Elm St|OPEN|C101", RunningProgram.Query("SELECT SystemID, Street, DeliveryStatus, CustomerTixID FROM RouteData ORDER BY Street"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ServiceCentersImportStopsOnAShortLine()
+        Using app As New RunningProgram(ServiceCenters)
+            Drop(app, "c.csv", "5,Elm St,3")
+            app.Click(app.Main.FileImportCustomerTickets)
+            app.Reply("Current file has 3 field(s) of data", "OK")
+            Assert.Equal("Import Failed!", app.OnUi(Function() app.Main.StatusBar.Text))
+            Assert.DoesNotContain(Path.Combine(app.Folder, "New Tickets", "OutputFile.txt"), OpenFiles())
         End Using
     End Sub
 

@@ -135,6 +135,13 @@ Public Class RunningProgram
                   End Function)
     End Sub
 
+    ''' <summary>Waits until the UI thread's loop has run dry, e.g. after the code that a timer's tick runs past a closed message box.</summary>
+    Public Sub WaitIdle()
+        idle = False
+        Main.BeginInvoke(New Action(Sub() idle = False))
+        WaitUntil(Function() idle)
+    End Sub
+
     Public Sub Click(item As MenuItem)
         Act(Sub() item.PerformClick())
     End Sub
