@@ -241,7 +241,7 @@ Partial Public Class frmMain
     ''' One field of a comma-separated export line. A value holding a comma, a quote or a line
     ''' break is put in quotes, with its quotes doubled, so it stays one field.
     ''' </summary>
-    Private Function CsvField(ByVal value As Object) As String
+    Friend Function CsvField(ByVal value As Object) As String
         Dim str As String = value.ToString
         If str.IndexOfAny(New Char() {","c, """"c, ControlChars.Cr, ControlChars.Lf}) >= 0 Then
             Return """" & str.Replace("""", """""") & """"
@@ -609,7 +609,7 @@ Partial Public Class frmMain
                         Dim dtDateTime As DateTime
                         dtDateTime = CDate(dr.Item(12))
                         ' only put the data to file if there is latitude data
-                        If dr.Item(5).ToString.Replace("No Fix", "") <> "" Then
+                        If dr.Item(5).ToString <> "" And dr.Item(5).ToString <> "No Fix" Then
                             ' An empty latitude or the "No Fix" marker skips a row. Skipped rows
                             ' still advance the counter and progress bar.
                             objWriter.WriteLine(vbTab & vbTab & "<Placemark>")

@@ -225,21 +225,21 @@ Public Class frmSynchronize
                 For Each dr As DataRow In dt.Rows
                     Dim dt_DateTime As DateTime = CDate(dr(12))
 
-                    strExportLine = CsvField(dr(11).ToString()) & ","
-                    strExportLine = strExportLine & CsvField(dr(0).ToString()) & ","
-                    strExportLine = strExportLine & CsvField(dr(1).ToString()) & ","
-                    strExportLine = strExportLine & CsvField(dr(14).ToString()) & ","
-                    strExportLine = strExportLine & CsvField(dr(10).ToString()) & ","
-                    strExportLine = strExportLine & CsvField(dr(4).ToString()) & ","
-                    strExportLine = strExportLine & CsvField(dr(2).ToString()) & ","
-                    strExportLine = strExportLine & CsvField(dr(3).ToString()) & ","
-                    strExportLine = strExportLine & CsvField(dr(9).ToString()) & ","
+                    strExportLine = frmMain.CsvField(dr(11).ToString()) & ","
+                    strExportLine = strExportLine & frmMain.CsvField(dr(0).ToString()) & ","
+                    strExportLine = strExportLine & frmMain.CsvField(dr(1).ToString()) & ","
+                    strExportLine = strExportLine & frmMain.CsvField(dr(14).ToString()) & ","
+                    strExportLine = strExportLine & frmMain.CsvField(dr(10).ToString()) & ","
+                    strExportLine = strExportLine & frmMain.CsvField(dr(4).ToString()) & ","
+                    strExportLine = strExportLine & frmMain.CsvField(dr(2).ToString()) & ","
+                    strExportLine = strExportLine & frmMain.CsvField(dr(3).ToString()) & ","
+                    strExportLine = strExportLine & frmMain.CsvField(dr(9).ToString()) & ","
                     strExportLine = strExportLine & dt_DateTime.ToString("MM/dd/yyyy HH:mm:ss") & ","
-                    strExportLine = strExportLine & CsvField(dr(13).ToString()) & ","
-                    strExportLine = strExportLine & CsvField(dr(5).ToString()) & ","
-                    strExportLine = strExportLine & CsvField(dr(6).ToString()) & ","
-                    strExportLine = strExportLine & CsvField(dr(7).ToString()) & ","
-                    strExportLine = strExportLine & CsvField(dr(8).ToString())
+                    strExportLine = strExportLine & frmMain.CsvField(dr(13).ToString()) & ","
+                    strExportLine = strExportLine & frmMain.CsvField(dr(5).ToString()) & ","
+                    strExportLine = strExportLine & frmMain.CsvField(dr(6).ToString()) & ","
+                    strExportLine = strExportLine & frmMain.CsvField(dr(7).ToString()) & ","
+                    strExportLine = strExportLine & frmMain.CsvField(dr(8).ToString())
 
                     If i = nCount Then
                         fsOutput.Write(strExportLine)
@@ -353,11 +353,6 @@ Public Class frmSynchronize
         Else
             Return Nothing
         End If
-    End Function
-    ''' <summary>A CSV field as written: quoted, its quotes doubled, when it holds a comma, a quote or a line break.</summary>
-    Private Function CsvField(ByVal value As String) As String
-        If value.IndexOfAny(New Char() {","c, """"c, Chr(13), Chr(10)}) < 0 Then Return value
-        Return """" & value.Replace("""", """""") & """"
     End Function
     Public Sub ImportData(ByVal importfilepath As String)
         Dim strqueryreturn As String = ""
