@@ -273,7 +273,6 @@ Public Class frmAddAddress
         Catch ex As Exception
             Dim e_log As New ErrorLogger
             e_log.save_error("frmAddAddress_btnAddAddress_Click Error: " & ex.Message)
-            MsgBox("Error, unable to add the service to the database!" & vbCrLf & ex.Message)
             btnAddService.Enabled = True
         End Try
     End Sub
