@@ -225,21 +225,21 @@ Public Class frmSynchronize
                 For Each dr As DataRow In dt.Rows
                     Dim dt_DateTime As DateTime = CDate(dr(12))
 
-                    strExportLine = frmMain.CsvField(dr(11).ToString()) & ","
-                    strExportLine = strExportLine & frmMain.CsvField(dr(0).ToString()) & ","
-                    strExportLine = strExportLine & frmMain.CsvField(dr(1).ToString()) & ","
-                    strExportLine = strExportLine & frmMain.CsvField(dr(14).ToString()) & ","
-                    strExportLine = strExportLine & frmMain.CsvField(dr(10).ToString()) & ","
-                    strExportLine = strExportLine & frmMain.CsvField(dr(4).ToString()) & ","
-                    strExportLine = strExportLine & frmMain.CsvField(dr(2).ToString()) & ","
-                    strExportLine = strExportLine & frmMain.CsvField(dr(3).ToString()) & ","
-                    strExportLine = strExportLine & frmMain.CsvField(dr(9).ToString()) & ","
+                    strExportLine = frmMain.CsvField(dr(11)) & ","
+                    strExportLine = strExportLine & frmMain.CsvField(dr(0)) & ","
+                    strExportLine = strExportLine & frmMain.CsvField(dr(1)) & ","
+                    strExportLine = strExportLine & frmMain.CsvField(dr(14)) & ","
+                    strExportLine = strExportLine & frmMain.CsvField(dr(10)) & ","
+                    strExportLine = strExportLine & frmMain.CsvField(dr(4)) & ","
+                    strExportLine = strExportLine & frmMain.CsvField(dr(2)) & ","
+                    strExportLine = strExportLine & frmMain.CsvField(dr(3)) & ","
+                    strExportLine = strExportLine & frmMain.CsvField(dr(9)) & ","
                     strExportLine = strExportLine & dt_DateTime.ToString("MM/dd/yyyy HH:mm:ss") & ","
-                    strExportLine = strExportLine & frmMain.CsvField(dr(13).ToString()) & ","
-                    strExportLine = strExportLine & frmMain.CsvField(dr(5).ToString()) & ","
-                    strExportLine = strExportLine & frmMain.CsvField(dr(6).ToString()) & ","
-                    strExportLine = strExportLine & frmMain.CsvField(dr(7).ToString()) & ","
-                    strExportLine = strExportLine & frmMain.CsvField(dr(8).ToString())
+                    strExportLine = strExportLine & frmMain.CsvField(dr(13)) & ","
+                    strExportLine = strExportLine & frmMain.CsvField(dr(5)) & ","
+                    strExportLine = strExportLine & frmMain.CsvField(dr(6)) & ","
+                    strExportLine = strExportLine & frmMain.CsvField(dr(7)) & ","
+                    strExportLine = strExportLine & frmMain.CsvField(dr(8))
 
                     If i = nCount Then
                         fsOutput.Write(strExportLine)
