@@ -31,6 +31,7 @@ Public Class Server
         Dim bResult As Boolean = False
         Dim strUri As String = "https://" & fieldsite & ".routeportal.example/api/upload/files/"
         Dim httpreq As HttpWebRequest = CType(System.Net.HttpWebRequest.Create(ServerUrl(strUri)), System.Net.HttpWebRequest)
+        Dim localfile As FileStream = Nothing
 
         Try
 
@@ -78,7 +79,7 @@ Public Class Server
             'Write the file into the httprequest stream.
             requestStream.Write(boundarybytes, 0, boundarybytes.Length)
             'The placeholders are replaced by the file parameters. 3 total.
-            Dim strFileHeaderTemplate As String = "Content-Disposition: form-data; name=""{0}""; filename=""{1}""" & vbCrLf & "Type: ""{2}""" & vbCrLf & vbCrLf
+            Dim strFileHeaderTemplate As String = "Content-Disposition: form-data; name=""{0}""; filename=""{1}""" & vbCrLf & "Content-Type: {2}" & vbCrLf & vbCrLf
 
             ' The filename sent is the full local path.
             Dim filedata As String = String.Format(strFileHeaderTemplate, "upload_file", localfilepath, filetype)
@@ -86,7 +87,7 @@ Public Class Server
             requestStream.Write(filebytes, 0, filebytes.Length)
 
             'Read the file chunk by chunk from the hard disk, and send to the upload stream.
-            Dim localfile As New FileStream(localfilepath, FileMode.Open, FileAccess.Read)
+            localfile = New FileStream(localfilepath, FileMode.Open, FileAccess.Read)
             ' Buffer is twice the file length plus one byte, e.g. 2,001 bytes for a 1,000-byte
             ' file, so the loop ends on a zero-byte read, not on a full buffer.
             Dim sendBuffer As Byte() = New Byte(CInt((localfile.Length * 2))) {}
@@ -140,6 +141,8 @@ Public Class Server
             logz.save_error("Upload Error: " & ex.ToString)
 
         Finally
+            ' A write that fails partway through leaves the file open until here.
+            If localfile IsNot Nothing Then localfile.Close()
             httpreq = Nothing
         End Try
 
@@ -276,7 +279,7 @@ Public Class Server
             Dim strXAuthorization As String
             Dim AuthToken As String
             Dim response As HttpWebResponse
-            Dim file As FileStream
+            Dim file As FileStream = Nothing
             Dim nBytesRead As Integer
             Dim aBytes As Byte()
 
@@ -348,6 +351,10 @@ Public Class Server
                 Dim logz As New ErrorLogger
                 logz.save_error("FileDownload Exception - The Server returned an error: " & ex.ToString)
 
+            Finally
+                ' Closing the response also closes its stream.
+                If file IsNot Nothing Then file.Close()
+                response.Close()
             End Try
 
         Catch ex As WebException

@@ -265,6 +265,7 @@ Partial Public Class frmMain
         Dim Records As Integer
         Dim iLastRecord As Integer
         Dim str As String = ""
+        Dim objWriter As System.IO.StreamWriter = Nothing
         ' Submit is hidden during the export and shown again after it only if it was shown before.
         Dim bSubmitVisible As Boolean = picBoxSubmit.Visible
 
@@ -303,7 +304,6 @@ Partial Public Class frmMain
             Select Case ExportFormat
                 Case 1
                     ' Export this data to a CSV file
-                    Dim objWriter As System.IO.StreamWriter
                     objWriter = System.IO.File.AppendText(EXPORT_FILE & System.DateTime.Now.ToString("MMddyyHHmmss") & "_" & strComputerName & ".csv")
 
                     ' Include the header row
@@ -367,7 +367,6 @@ Partial Public Class frmMain
                 Case 6
 
                     ' Export this data to a CSV file
-                    Dim objWriter As System.IO.StreamWriter
                     objWriter = System.IO.File.AppendText(EXPORT_FILE_CID & System.DateTime.Now.ToString("MMddyyHHmmss") & "_" & strComputerName & ".csv")
 
                     ' Include the header row
@@ -424,7 +423,6 @@ Partial Public Class frmMain
 
                 Case 0
                     ' Export this data to a text file
-                    Dim objWriter As System.IO.StreamWriter
                     objWriter = System.IO.File.AppendText(EXPORT_FILE & System.DateTime.Now.ToString("MMddyyHHmmss") & "_" & strComputerName & ".txt")
 
                     ' Include the header row
@@ -473,7 +471,6 @@ Partial Public Class frmMain
                 Case 2 ' Export data in the MRO 6 formatted .txt file
 
                     ' Export this data to a text file
-                    Dim objWriter As System.IO.StreamWriter
                     ' MRO 6 and MRO 4 exports share this file prefix and extension.
                     objWriter = System.IO.File.AppendText(EXPORT_FILE_MRO & System.DateTime.Now.ToString("MMddyyHHmmss") & "_" & strComputerName & ".txt")
 
@@ -536,7 +533,6 @@ Partial Public Class frmMain
                 Case 4 ' Export data in the MRO 4 formatted .txt file
 
                     ' Export this data to a text file
-                    Dim objWriter As System.IO.StreamWriter
                     objWriter = System.IO.File.AppendText(EXPORT_FILE_MRO & System.DateTime.Now.ToString("MMddyyHHmmss") & "_" & strComputerName & ".txt")
 
                     ' Initialize the progress bar
@@ -592,7 +588,6 @@ Partial Public Class frmMain
 
                 Case 3
                     ' Export this data to a KML files
-                    Dim objWriter As System.IO.StreamWriter
                     objWriter = System.IO.File.AppendText(EXPORT_FILE & System.DateTime.Now.ToString("MMddyyHHmmss") & "_" & strComputerName & ".kml")
 
                     ' write the header of the .kml file
@@ -664,7 +659,6 @@ Partial Public Class frmMain
                     ' maximum of 0.
                     Records = allTransInventory.Rows.Count - 1
                     Dim iLastInvRecord As Integer = Records
-                    Dim objWriter As System.IO.StreamWriter
                     objWriter = System.IO.File.AppendText(EXPORT_FILE_INVENTORY & System.DateTime.Now.ToString("MMddyyHHmmss") & "_" & strComputerName & ".csv")
                     ' Include the header row
                     objWriter.WriteLine("rfid, serial, size, cart_type,born_date, status, house, street, unit, date_delivered")
@@ -777,8 +771,10 @@ Partial Public Class frmMain
                 End If
             End If
         Catch ex As Exception
-            ' Any exception during export lands here. It is logged, the status bar shows the
-            ' failure, and the buttons and progress bar are put back as after an export.
+            ' Any exception during export lands here. The open file is closed with the rows written
+            ' so far, the error is logged, the status bar shows the failure, and the buttons and
+            ' progress bar are put back as after an export.
+            If objWriter IsNot Nothing Then objWriter.Close()
             Dim obj As New ErrorLogger
             obj.save_error("Error, unable to Export Data" + vbCrLf + ex.ToString)
             StatusBar.Text = "Export Failed!"

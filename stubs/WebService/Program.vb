@@ -281,7 +281,7 @@ Module Program
     ''' An upload, read as the program writes it: the body starts with CRLF and the delimiter, each
     ''' field is a part "Content-Disposition: params; name=..." (file_type: Tickets or Carts), and the
     ''' file is the last part "Content-Disposition: form-data; name="upload_file"; filename="&lt;local
-    ''' path&gt;"" with a "Type: ..." line. The file is stored as &lt;uploads&gt;/&lt;site&gt;/&lt;file_type&gt;/&lt;file
+    ''' path&gt;"" with a "Content-Type: ..." line. The file is stored as &lt;uploads&gt;/&lt;site&gt;/&lt;file_type&gt;/&lt;file
     ''' name&gt; (a number added when that name is taken). Answers 201 with what was stored.
     ''' </summary>
     Private Sub Upload(ByVal context As HttpListenerContext, ByVal site As String)
