@@ -171,7 +171,7 @@ Partial Public Class Database
     ''' </summary>
     Public Function QueryCompletedStreetsRouteData(ByVal completed As String) As List(Of String)
         Dim _Command As SqlCeCommand = New SqlCeCommand
-        Dim str As SqlCeResultSet = Nothing
+        Dim rsStreets As SqlCeResultSet = Nothing
         Dim newdr As SqlCeResultSet = Nothing
         Dim cmd As SqlCeCommand = New SqlCeCommand
         Dim _list As New List(Of String)
@@ -188,18 +188,18 @@ Partial Public Class Database
             Param1.DbType = DbType.String
             Param1.Value = completed
             _Command.Parameters.Add(Param1)
-            str = _Command.ExecuteResultSet(ResultSetOptions.None)
+            rsStreets = _Command.ExecuteResultSet(ResultSetOptions.None)
             ' All names are collected before any per-street count runs, so the second query only
             ' starts once this result set has been read to the end.
-            Dim dr As List(Of String) = New List(Of String)
-            While str.Read
-                dr.Add(str.GetString(0))
+            Dim lstStreets As List(Of String) = New List(Of String)
+            While rsStreets.Read
+                lstStreets.Add(rsStreets.GetString(0))
             End While
-            str.Close()
-            str.Dispose()
-            If dr.Count > 0 Then
+            rsStreets.Close()
+            rsStreets.Dispose()
+            If lstStreets.Count > 0 Then
                 Dim _count As Integer = 0
-                For Each item As String In dr
+                For Each item As String In lstStreets
                     cmd = sqlCon.CreateCommand()
                     cmd.CommandTimeout = 0
                     ' COUNT(RouteID) skips rows whose RouteID is NULL, so such rows never hold a
@@ -237,7 +237,7 @@ Partial Public Class Database
             Dim log As New ErrorLogger
             log.save_error("QueryCompletedStreetsRouteData Exception: " & vbNewLine & ex.Message)
         Finally
-            If str IsNot Nothing Then str.Dispose()
+            If rsStreets IsNot Nothing Then rsStreets.Dispose()
             If newdr IsNot Nothing Then newdr.Dispose()
             _Command.Dispose()
             _Command = Nothing

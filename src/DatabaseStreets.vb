@@ -370,7 +370,7 @@ Partial Public Class Database
     ''' <returns>Boolean, True of delete finished, False if sql/delete error</returns>
     ''' <remarks>Skips open/incomplete street names</remarks>
     Public Function DeleteListOfStreets(ByVal streets As List(Of String)) As Boolean
-        Dim dbCOmmand As New SqlCeCommand
+        Dim dbCommand As New SqlCeCommand
         Dim boolSuccess As Boolean = False
 
         Try
@@ -378,24 +378,24 @@ Partial Public Class Database
             ' names already processed stay deleted, the rest are untouched, and False is returned.
             ' An empty list deletes nothing and returns True.
             For Each street As String In streets
-                dbCOmmand = sqlCon.CreateCommand
-                dbCOmmand.CommandTimeout = 0
+                dbCommand = sqlCon.CreateCommand
+                dbCommand.CommandTimeout = 0
                 ' Streets still open are left in place without error, and names not in the table
                 ' are ignored. True therefore means every statement ran, not that every name was
                 ' removed.
-                dbCOmmand.CommandText = "DELETE FROM Streets WHERE (StreetName = @StreetName) AND (OpenTickets = '0')"
-                dbCOmmand.CommandType = CommandType.Text
+                dbCommand.CommandText = "DELETE FROM Streets WHERE (StreetName = @StreetName) AND (OpenTickets = '0')"
+                dbCommand.CommandType = CommandType.Text
 
                 Dim sqlStreet As New SqlCeParameter
                 sqlStreet.ParameterName = "@StreetName"
                 sqlStreet.DbType = DbType.String
                 sqlStreet.Value = street
-                dbCOmmand.Parameters.Add(sqlStreet)
+                dbCommand.Parameters.Add(sqlStreet)
 
-                dbCOmmand.ExecuteNonQuery()
+                dbCommand.ExecuteNonQuery()
 
                 sqlStreet = Nothing
-                dbCOmmand.Dispose()
+                dbCommand.Dispose()
             Next
             boolSuccess = True
         Catch sqlEx As SqlCeException
@@ -407,8 +407,8 @@ Partial Public Class Database
             Dim errLogger As New ErrorLogger
             errLogger.save_error("DeleteListOfStreets Exception: " & vbNewLine & ex.Message)
         Finally
-            dbCOmmand.Dispose()
-            dbCOmmand = Nothing
+            dbCommand.Dispose()
+            dbCommand = Nothing
         End Try
 
         Return boolSuccess
@@ -678,11 +678,11 @@ Partial Public Class Database
                                     "ORDER BY StreetName"
             dbCommand.CommandType = Data.CommandType.Text
 
-            Dim boolOpen As New SqlCeParameter
-            boolOpen.ParameterName = "@UploadedTickets"
-            boolOpen.DbType = DbType.Boolean
-            boolOpen.Value = True
-            dbCommand.Parameters.Add(boolOpen)
+            Dim boolUploadedTickets As New SqlCeParameter
+            boolUploadedTickets.ParameterName = "@UploadedTickets"
+            boolUploadedTickets.DbType = DbType.Boolean
+            boolUploadedTickets.Value = True
+            dbCommand.Parameters.Add(boolUploadedTickets)
 
             resultSet = dbCommand.ExecuteResultSet(ResultSetOptions.None)
 

@@ -58,8 +58,8 @@ Public Class GPS
         End If
 
         'Read the information
-        Dim Sts As String = serialPort.ReadTo(Chr(13) & Chr(10))
-        Dim Data() As String = Sts.Split(New Char() {","c})
+        Dim strLine As String = serialPort.ReadTo(Chr(13) & Chr(10))
+        Dim Data() As String = strLine.Split(New Char() {","c})
 
         'Add values for lat and long if they are available
         If Data.Length > 4 Then

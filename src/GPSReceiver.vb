@@ -302,9 +302,9 @@ Public Class GPSReceiver
         psi.FileName = ".\Windows\GPS_Top.exe"
         p = Process.Start(psi)
         Sleep(1000)
-        Dim bKey2 As Byte = 13
-        Call keybd_event(bKey2, 0, 0, 0)
-        Call keybd_event(bKey2, 0, 2, 0)
+        Dim bEnterKey As Byte = 13
+        Call keybd_event(bEnterKey, 0, 0, 0)
+        Call keybd_event(bEnterKey, 0, 2, 0)
         Sleep(500)
 
 

@@ -97,11 +97,11 @@ Public Class frmAddAddress
         InputPanel.Enabled = False
     End Sub
 
-    Private Sub txtSuffix_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtUnit.GotFocus
+    Private Sub txtUnit_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtUnit.GotFocus
         InputPanel.Enabled = True
     End Sub
 
-    Private Sub txtSuffix_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtUnit.LostFocus
+    Private Sub txtUnit_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtUnit.LostFocus
         InputPanel.Enabled = False
     End Sub
 
@@ -181,7 +181,7 @@ Public Class frmAddAddress
         btnAddNewStreet.Enabled = True
     End Sub
 
-    Private Sub btnAddAddress_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAddService.Click
+    Private Sub btnAddService_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAddService.Click
         ' The button is disabled at once so a second tap cannot insert the same ticket twice. It
         ' stays disabled until one of the input handlers re-evaluates the fields, or an error
         ' below lets the user try again.

@@ -197,9 +197,9 @@ Public Class frmConfigureSizesTypes
         'get the current row index
         Dim intCurrentRowIndex As Integer = dgConfigure.CurrentRowIndex
         'based on the cart row index, get the size or type
-        Dim strType As String = dgConfigure.Item(intCurrentRowIndex, 0)
+        Dim strCurrentValue As String = dgConfigure.Item(intCurrentRowIndex, 0)
         'prompt the user are they sure?
-        Dim result As MsgBoxResult = MsgBox("Are you sure you want to remove " & strType & "?", MsgBoxStyle.YesNo)
+        Dim result As MsgBoxResult = MsgBox("Are you sure you want to remove " & strCurrentValue & "?", MsgBoxStyle.YesNo)
         'delete it from the configuration list?
         If result = MsgBoxResult.Yes Then
             If cboSelect.Text = "Cart Sizes" Then

@@ -80,8 +80,8 @@ Partial Public Class frmMain
     ''' </summary>
     Private Sub ImportCustomerTicketData()
         Dim strStreet As String = cboStreet.Text
-        Dim strName As String = ""
-        Dim lstUndeliveredStreets, lstStreets As List(Of String)
+        Dim strExistingStatus As String = ""
+        Dim lstCompletedStreets, lstStreets As List(Of String)
         Dim dr As DataRow
         Dim str() As String
         Dim strFile As String
@@ -257,7 +257,7 @@ Partial Public Class frmMain
                         str(0) = "ADHOC"
                     End If
 
-                    strName = clsDatabase.QuerySystemIDExistsRouteData(str(0))
+                    strExistingStatus = clsDatabase.QuerySystemIDExistsRouteData(str(0))
 
                     ' Values are positional and must follow the column order of
                     ' CreateRouteDataTable; for example, str(3), the UnitNumber field, goes to
@@ -284,9 +284,9 @@ Partial Public Class frmMain
             ' Indexes are dropped before the final bulk insert and rebuilt after it. Batches
             ' flushed inside the loop were inserted with the indexes still present. Only the four
             ' NCI_ indexes below are recreated.
-            For Each strColumnName In lstIndexes
+            For Each strIndexName In lstIndexes
 
-                clsDatabase.DropIndexRouteData(strColumnName)
+                clsDatabase.DropIndexRouteData(strIndexName)
 
             Next
 
@@ -363,11 +363,11 @@ Partial Public Class frmMain
 
             ' Every street returned for the OPEN status gets OpenTickets set to False; the rest
             ' keep True from the insert.
-            lstUndeliveredStreets = clsDatabase.QueryCompletedStreetsRouteData(DELIVERY_NOT_COMPLETED)
+            lstCompletedStreets = clsDatabase.QueryCompletedStreetsRouteData(DELIVERY_NOT_COMPLETED)
 
-            For Each strUndeliveredStreet As String In lstUndeliveredStreets
+            For Each strCompletedStreet As String In lstCompletedStreets
 
-                clsDatabase.UpdateOpenTicketsStreet(strUndeliveredStreet, False)
+                clsDatabase.UpdateOpenTicketsStreet(strCompletedStreet, False)
 
             Next
 
@@ -428,8 +428,8 @@ ExitImplementation:
     Private Sub ImportData()
 
         Dim strStreet As String = cboStreet.Text
-        Dim strName As String = ""
-        Dim lstUndeliveredStreets, lstStreets As List(Of String)
+        Dim strExistingStatus As String = ""
+        Dim lstCompletedStreets, lstStreets As List(Of String)
         Dim dr As DataRow
         Dim str() As String
         Dim strFile As String
@@ -584,13 +584,13 @@ ExitImplementation:
                     ' batch. The lookup gets only the SystemID and cannot see rows queued in dt. A
                     ' new SystemID repeated within one import is therefore queued once per line,
                     ' unless a flush fell between them.
-                    strName = clsDatabase.QuerySystemIDExistsRouteData(str(0))
+                    strExistingStatus = clsDatabase.QuerySystemIDExistsRouteData(str(0))
 
-                    If strName = "" Then
+                    If strExistingStatus = "" Then
 
                         dt.Rows.Add(str(1), str(2), str(8).ToUpper(), str(0), str(5), str(3), str(4), str(6), str(7), strCustomerTixID)
 
-                    ElseIf strName <> str(8).ToUpper Then
+                    ElseIf strExistingStatus <> str(8).ToUpper Then
 
                         clsDatabase.UpdateDeliveryStatusBySystemIDRouteData(str(8).ToUpper, str(0))
 
@@ -612,9 +612,9 @@ ExitImplementation:
             Dim lstIndexes As List(Of String)
             lstIndexes = clsDatabase.QueryAllIndexesRouteData()
 
-            For Each strColumnName In lstIndexes
+            For Each strIndexName In lstIndexes
 
-                clsDatabase.DropIndexRouteData(strColumnName)
+                clsDatabase.DropIndexRouteData(strIndexName)
 
             Next
 
@@ -680,11 +680,11 @@ ExitImplementation:
 
             End If
 
-            lstUndeliveredStreets = clsDatabase.QueryCompletedStreetsRouteData(DELIVERY_NOT_COMPLETED)
+            lstCompletedStreets = clsDatabase.QueryCompletedStreetsRouteData(DELIVERY_NOT_COMPLETED)
 
-            For Each strUndeliveredStreet As String In lstUndeliveredStreets
+            For Each strCompletedStreet As String In lstCompletedStreets
 
-                clsDatabase.UpdateOpenTicketsStreet(strUndeliveredStreet, False)
+                clsDatabase.UpdateOpenTicketsStreet(strCompletedStreet, False)
 
             Next
 

@@ -586,7 +586,7 @@ Partial Public Class frmMain
         End If
     End Sub
 
-    Private Sub FileClearCompletedTransactions_Click(ByVal sender As Object, ByVal e As EventArgs) Handles DatabaseClearCompletedTransactions.Click
+    Private Sub DatabaseClearCompletedTransactions_Click(ByVal sender As Object, ByVal e As EventArgs) Handles DatabaseClearCompletedTransactions.Click
         Dim Result As MsgBoxResult
         Result = MsgBox("Are you sure you want to clear all of the completed transactions from the handheld?", vbYesNo)
         If Result = DialogResult.Yes Then

@@ -206,29 +206,29 @@ Partial Public Class frmMain
             If MemoryData.ToString.Length < 24 Then
                 Return
             End If
-            Dim rfindex As String = Microsoft.VisualBasic.Right(MemoryData.ToString, 24)
+            Dim rfidTag As String = Microsoft.VisualBasic.Right(MemoryData.ToString, 24)
 
             If frmScanInventory.Visible Then
                 'Use delegate for multi-threading the RFID Inventory UI display update
                 Dim processInventory As New DelSubProcessRFIDInventory(AddressOf ProcessRFIDInventory)
                 ' Inventory reads return here and never enter lstRFIDTagsRead, so they can't
                 ' affect the single-tag delivery read.
-                Invoke(processInventory, New Object() {rfindex})
+                Invoke(processInventory, New Object() {rfidTag})
                 Return
             Else
                 ' Each tag is kept only once, so repeated reads of the same tag during the read
                 ' window still count as one. ReadRFID relies on this when it treats a count above
                 ' one as several different tags.
-                If Not lstRFIDTagsRead.Contains(rfindex) Then
-                    lstRFIDTagsRead.Add(rfindex)
+                If Not lstRFIDTagsRead.Contains(rfidTag) Then
+                    lstRFIDTagsRead.Add(rfidTag)
                     System.Media.SystemSounds.Hand.Play()
                 End If
             End If
         Else
             'RFID Write data lands here
-            Dim rfindex As String = Microsoft.VisualBasic.Right(MemoryData.ToString, 24)
-            If Not lstRFIDTagsRead.Contains(rfindex) Then
-                lstRFIDTagsRead.Add(rfindex)
+            Dim rfidTag As String = Microsoft.VisualBasic.Right(MemoryData.ToString, 24)
+            If Not lstRFIDTagsRead.Contains(rfidTag) Then
+                lstRFIDTagsRead.Add(rfidTag)
             End If
         End If
     End Sub

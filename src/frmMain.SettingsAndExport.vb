@@ -653,7 +653,7 @@ Partial Public Class frmMain
                     ' Export the inventory data to a CSV file
                     ' make sure to delete all entries in the inventory table if the user requests
                     Dim allTransInventory As New DataTable
-                    Dim strMFG As String()
+                    Dim strLocationParts As String()
                     allTransInventory = clsDatabase.QueryAllTagsInventory()
                     ' Same last-index rule as above. An empty inventory gives -1 and a progress
                     ' maximum of 0.
@@ -671,7 +671,7 @@ Partial Public Class frmMain
                     Dim house As String = "", street As String = "", unit As String = ""
 
                     ' born_date is the export day, the same for every row, not a stored value.
-                    Dim dtDateTime As String = DateTime.Now().ToString("MM/dd/yyyy")
+                    Dim strBornDate As String = DateTime.Now().ToString("MM/dd/yyyy")
                     Dim strSerial As String
                     Dim eventDate As String
                     For Each dr As DataRow In allTransInventory.Rows()
@@ -694,10 +694,10 @@ Partial Public Class frmMain
                             ' so "12-Main St-B" gives 12, Main St and B. Fewer than three parts
                             ' throws on the missing index. Parts past the third are dropped, so a
                             ' hyphen inside a street name shifts the fields.
-                            strMFG = dr.Item(4).ToString.Split("-")
-                            house = strMFG(0)
-                            street = strMFG(1)
-                            unit = strMFG(2)
+                            strLocationParts = dr.Item(4).ToString.Split("-")
+                            house = strLocationParts(0)
+                            street = strLocationParts(1)
+                            unit = strLocationParts(2)
                             If house = Nothing Then
                                 house = ""
                             End If
@@ -714,7 +714,7 @@ Partial Public Class frmMain
                         str = str & strSerial & ","
                         str = str & dr.Item(2).ToString & ","
                         str = str & dr.Item(3).ToString & ","
-                        str = str & dtDateTime & ","
+                        str = str & strBornDate & ","
                         str = str & dr.Item(1).ToString & ","
                         str = str & house & ","
                         str = str & street & ","

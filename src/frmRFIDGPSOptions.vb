@@ -1,5 +1,5 @@
 Public Class frmRFIDGPSOptions
-    Dim localtime As DateTime
+    Dim receiverTime As DateTime
     Public strLastGPSDateTime As String = ""
     Private Sub cboPowerLevel_TextChanged(sender As Object, e As EventArgs) Handles cboPowerLevel.TextChanged
         ' Convert.ToInt32 returns 0 when no item is selected.
@@ -15,7 +15,7 @@ Public Class frmRFIDGPSOptions
             tmrLiveGPSData.Enabled = False
         End If
     End Sub
-    Private Sub frmRFIDOptions_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub frmRFIDGPSOptions_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         'Intermec readers have power settings as a percentage, other readers are in dB
         cboPowerLevel.Items.Clear()
         If frmMain.bIntermecDevice Then
@@ -128,19 +128,19 @@ Public Class frmRFIDGPSOptions
 
         If frmMain.strGPSDateTime <> "" Then
 
-            Dim date1 As DateTime
+            Dim gpsTime As DateTime
 
             If InStr(frmMain.GPSReceiver.GPSTime, ":") <> 0 Then
-                date1 = CDate(frmMain.GPSReceiver.GPSTime)
+                gpsTime = CDate(frmMain.GPSReceiver.GPSTime)
             Else
                 ' GPSTime without colons must be at least six characters, read as hhmmss, so
                 ' "123045" becomes "12:30:45". A shorter value makes Substring throw, and this
                 ' line is outside the Try.
-                date1 = CDate(frmMain.GPSReceiver.GPSTime.Substring(0, 2) & ":" & frmMain.GPSReceiver.GPSTime.Substring(2, 2) & ":" & frmMain.GPSReceiver.GPSTime.Substring(4, 2))
+                gpsTime = CDate(frmMain.GPSReceiver.GPSTime.Substring(0, 2) & ":" & frmMain.GPSReceiver.GPSTime.Substring(2, 2) & ":" & frmMain.GPSReceiver.GPSTime.Substring(4, 2))
             End If
 
             ' CDate returns an unspecified-kind value, which ToLocalTime treats as UTC.
-            txtGPSDateTime.Text = date1.ToLocalTime()
+            txtGPSDateTime.Text = gpsTime.ToLocalTime()
 
         Else
             txtGPSDateTime.Text = frmMain.strGPSDateTime
@@ -174,8 +174,8 @@ Public Class frmRFIDGPSOptions
 
         If frmMain.bIntermecDevice = False And frmMain.bMotorolaDevice = False Then
             If frmMain.GPSReceiver.GPSTime <> "" Then
-                localtime = CDate(frmMain.GPSReceiver.GPSTime.Substring(0, 2) & ":" & frmMain.GPSReceiver.GPSTime.Substring(2, 2) & ":" & frmMain.GPSReceiver.GPSTime.Substring(4, 2))
-                txtGPSDateTime.Text = localtime.ToLocalTime()
+                receiverTime = CDate(frmMain.GPSReceiver.GPSTime.Substring(0, 2) & ":" & frmMain.GPSReceiver.GPSTime.Substring(2, 2) & ":" & frmMain.GPSReceiver.GPSTime.Substring(4, 2))
+                txtGPSDateTime.Text = receiverTime.ToLocalTime()
             End If
         Else
             If InStr(frmMain.GPSReceiver.GPSTime, ":") <> 0 Then

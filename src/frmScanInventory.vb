@@ -12,10 +12,10 @@ Public Class frmScanInventory
     End Sub
 
     Private Sub frmScanInventory_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim X As String
-        Dim Y As String
-        Dim Z As String
-        Dim A As String
+        Dim strCartSize As String
+        Dim strCartType As String
+        Dim strLocation As String
+        Dim strStatus As String
 
         iScannedInventoryCount = clsDatabase.QueryRFIDCountInventory()
         txtRFIDTagsScanned.Text = iScannedInventoryCount
@@ -23,29 +23,27 @@ Public Class frmScanInventory
         cboReadDuration.Text = frmMain.tmrReadInventory.Interval / 1000
         ' Trailing commas are trimmed so Split does not add an empty last entry: "A,B," gives "A"
         ' and "B".
-        Dim sLocations As String = frmMain.strInventoryLocations.TrimEnd(",")
-        Dim sArr As String() = sLocations.Split(",")
-        Dim sStatus As String = frmMain.strInventoryStatus.TrimEnd(",")
-        Dim bstrArr As String() = sStatus.Split(",")
+        Dim arrLocations As String() = frmMain.strInventoryLocations.TrimEnd(",").Split(",")
+        Dim arrStatuses As String() = frmMain.strInventoryStatus.TrimEnd(",").Split(",")
         Me.cboStatus.Items.Clear()
         Me.cboLocation.Items.Clear()
         Me.cboCartType.Items.Clear()
         Me.cboCartSize.Items.Clear()
         Me.lstRFIDTags.Items.Clear()
 
-        For Each X In frmMain.lstCartSizes
-            cboCartSize.Items.Add(X)
+        For Each strCartSize In frmMain.lstCartSizes
+            cboCartSize.Items.Add(strCartSize)
         Next
 
-        For Each Y In frmMain.lstCartTypes
-            cboCartType.Items.Add(Y)
+        For Each strCartType In frmMain.lstCartTypes
+            cboCartType.Items.Add(strCartType)
         Next
 
-        For Each Z In sArr
-            cboLocation.Items.Add(Z)
+        For Each strLocation In arrLocations
+            cboLocation.Items.Add(strLocation)
         Next
-        For Each A In bstrArr
-            cboStatus.Items.Add(A)
+        For Each strStatus In arrStatuses
+            cboStatus.Items.Add(strStatus)
         Next
     End Sub
 
@@ -56,90 +54,90 @@ Public Class frmScanInventory
     End Sub
 
     Private Sub MoveControlsUp()
-        Dim Y As Integer
+        Dim offset As Integer
         Dim p As New Point
         ' Every control moves up by the same 10 pixels, so their spacing is kept. The duration and
         ' count controls sit inside PnlSettings, so their shift is relative to the panel, which
         ' moves as well.
-        Y = 10
+        offset = 10
         p = Me.lblReadDuration.Location
-        p.Y = p.Y - Y
+        p.Y = p.Y - offset
         Me.lblReadDuration.Location = p
 
         p = Me.lblRFIDTagsRead.Location
-        p.Y = p.Y - Y
+        p.Y = p.Y - offset
         Me.lblRFIDTagsRead.Location = p
 
         p = Me.lblTriggerRFIDTagsRead.Location
-        p.Y = p.Y - Y
+        p.Y = p.Y - offset
         Me.lblTriggerRFIDTagsRead.Location = p
 
         p = Me.cboReadDuration.Location
-        p.Y = p.Y - Y
+        p.Y = p.Y - offset
         Me.cboReadDuration.Location = p
 
         p = Me.lstRFIDTags.Location
-        p.Y = p.Y - Y
+        p.Y = p.Y - offset
         Me.lstRFIDTags.Location = p
 
         p = Me.txtRFIDTagsScanned.Location
-        p.Y = p.Y - Y
+        p.Y = p.Y - offset
         Me.txtRFIDTagsScanned.Location = p
 
         p = Me.txtTriggerRFIDTagsRead.Location
-        p.Y = p.Y - Y
+        p.Y = p.Y - offset
         Me.txtTriggerRFIDTagsRead.Location = p
 
         p = Me.btnClose.Location
-        p.Y = p.Y - Y
+        p.Y = p.Y - offset
         Me.btnClose.Location = p
 
         p = Me.lblStatus.Location
-        p.Y = p.Y - Y
+        p.Y = p.Y - offset
         Me.lblStatus.Location = p
 
         p = Me.PicBoxSettings.Location
-        p.Y = p.Y - Y
+        p.Y = p.Y - offset
         Me.PicBoxSettings.Location = p
 
         p = Me.PnlSettings.Location
-        p.Y = p.Y - Y
+        p.Y = p.Y - offset
         Me.PnlSettings.Location = p
 
         p = Me.Label1.Location
-        p.Y = p.Y - Y
+        p.Y = p.Y - offset
         Me.Label1.Location = p
 
         p = Me.Label2.Location
-        p.Y = p.Y - Y
+        p.Y = p.Y - offset
         Me.Label2.Location = p
 
         p = Me.Label3.Location
-        p.Y = p.Y - Y
+        p.Y = p.Y - offset
         Me.Label3.Location = p
 
         p = Me.Label4.Location
-        p.Y = p.Y - Y
+        p.Y = p.Y - offset
         Me.Label4.Location = p
 
         p = Me.cboCartSize.Location
-        p.Y = p.Y - Y
+        p.Y = p.Y - offset
         Me.cboCartSize.Location = p
 
         p = Me.cboCartType.Location
-        p.Y = p.Y - Y
+        p.Y = p.Y - offset
         Me.cboCartType.Location = p
 
         p = Me.cboLocation.Location
-        p.Y = p.Y - Y
+        p.Y = p.Y - offset
         Me.cboLocation.Location = p
 
         p = Me.cboStatus.Location
-        p.Y = p.Y - Y
+        p.Y = p.Y - offset
         Me.cboStatus.Location = p
 
         p = Me.btnSave.Location
-        p.Y = p.Y - Y
+        p.Y = p.Y - offset
         Me.btnSave.Location = p
     End Sub
 

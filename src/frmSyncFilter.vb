@@ -111,13 +111,13 @@ Public Class frmSyncFilter
     Private Sub btnMainDownload_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnMainDownload.Click
         frmSynchronize.txtStatus.Focus()
         Try
-            Dim strOrderByDate As String = ""
+            Dim strDateFilter As String = ""
             If chkBoxDateFilter.Checked = True Then
                 ' The dates go out in the pickers' Short format text. DateTimePicker1 is the From
                 ' date and DateTimePicker2 the To date.
-                strOrderByDate = "&search_to_date=" & DateTimePicker2.Text & "&search_from_date=" & DateTimePicker1.Text
+                strDateFilter = "&search_to_date=" & DateTimePicker2.Text & "&search_from_date=" & DateTimePicker1.Text
             ElseIf chkBoxDateFilter.Checked = False Then
-                strOrderByDate = ""
+                strDateFilter = ""
             End If
             Dim strCartType As String = "&cart_type=" & Uri.EscapeDataString(cboCartType.Text)
             Dim strCartSize As String = "&cart_size=" & Uri.EscapeDataString(cboCartSize.Text)
@@ -176,7 +176,7 @@ Public Class frmSyncFilter
             Application.DoEvents()
             ' "ALL" is sent as literal text for every combo box that was left on it. The status
             ' filter is always present because the dic lookup succeeded.
-            Dim strUrl As String = "https://" & frmSynchronize.strFieldSite & ".tickets.example/api/ticket/list/?format=csv" & strCartSize & strCartType & strStatus & strRouteType & strRouteDay & strRoute & strOrderByDate
+            Dim strUrl As String = "https://" & frmSynchronize.strFieldSite & ".tickets.example/api/ticket/list/?format=csv" & strCartSize & strCartType & strStatus & strRouteType & strRouteDay & strRoute & strDateFilter
             If clsServer.FileDownload(strUrl, strDownloadFile, frmSynchronize.strFieldSite, frmSynchronize.strUserName, frmSynchronize.strPassword) = strDownloadFile Then
                 frmSynchronize.txtStatus.Text = "Download complete!"
                 frmSynchronize.txtStatus.ForeColor = Color.Green

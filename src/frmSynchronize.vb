@@ -356,7 +356,7 @@ Public Class frmSynchronize
     End Function
     Public Sub ImportData(ByVal importfilepath As String)
         Dim strqueryreturn As String = ""
-        Dim stuff As String()
+        Dim strLines As String()
         Dim street As String
 
         'Read in the number of records
@@ -365,12 +365,12 @@ Public Class frmSynchronize
             System.Windows.Forms.Application.DoEvents()
             Dim sinCount As New System.IO.StreamReader(importfilepath)
             Dim nline As Integer = 0
-            Dim nCountr As String = ""
+            Dim strFileText As String = ""
 
 
-            nCountr = sinCount.ReadToEnd()
-            stuff = nCountr.Split(Chr(13))
-            nline = stuff.Length - 1   'This is the count I want to insture that last row is complete and therefore subtract one row
+            strFileText = sinCount.ReadToEnd()
+            strLines = strFileText.Split(Chr(13))
+            nline = strLines.Length - 1   'This is the count I want to insture that last row is complete and therefore subtract one row
             If nline < 1 Then
                 txtStatus.Text = "No Data to Import!"
                 sinCount.Close()

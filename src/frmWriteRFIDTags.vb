@@ -152,7 +152,7 @@ Public Class frmWriteRFIDTags
         End If
     End Sub
 
-    Private Sub btnClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExit.Click
+    Private Sub btnExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExit.Click
         Me.Close()
     End Sub
 
@@ -203,7 +203,7 @@ Public Class frmWriteRFIDTags
 
             ' MultipleTagCheck passed, so the list holds exactly one EPC. It is used as the
             ' select filter for the write.
-            Dim newRFID As String = frmMain.lstRFIDTagsRead.Item(0).ToString
+            Dim currentRFID As String = frmMain.lstRFIDTagsRead.Item(0).ToString
 
             'Check for intermec device
             If frmMain.bIntermecDevice Then
@@ -220,7 +220,7 @@ Public Class frmWriteRFIDTags
                 Dim strRetVal As String = ""
                 ' The WHERE clause limits the write to the one tag just read, even if another
                 ' tag comes into range.
-                Dim strCMD As String = "WRITE EPCID=H" & RFIDtoWrite & " PASSWORD=H00000000 WHERE EPCID=H" & newRFID
+                Dim strCMD As String = "WRITE EPCID=H" & RFIDtoWrite & " PASSWORD=H00000000 WHERE EPCID=H" & currentRFID
 
                 strRetVal = frmMain.RFIDReader.Execute(strCMD)
                 RFIDWriteSuccess(True, RFIDtoWrite, strRetVal)
@@ -232,7 +232,7 @@ Public Class frmWriteRFIDTags
                 ' Reset before issuing the command, so that a True left over from an earlier
                 ' operation does not end the wait below.
                 frmMain.bRFIDWriteSuccess = False
-                frmMain.ATIDReader.AT570UHF_BankSelectWrite_TagSelect(CType(49, AT570UHF_NET.AT570UHF_NET.MEMBANK_CODE), 2, RFIDtoWrite, newRFID)
+                frmMain.ATIDReader.AT570UHF_BankSelectWrite_TagSelect(CType(49, AT570UHF_NET.AT570UHF_NET.MEMBANK_CODE), 2, RFIDtoWrite, currentRFID)
 
                 ' The loop ends when frmMain.bRFIDWriteSuccess turns True or the 3000 ms
                 ' tmrWriteTag tick clears Enabled. DoEvents is what lets that Tick run on this
@@ -409,13 +409,12 @@ Public Class frmWriteRFIDTags
             End If
 
             'Lock TID
-            Dim strRetVal2 As String = ""
-            ' strRetVal2 holds the command text here; the reply goes into strRetVal.
+            Dim strCMD2 As String = ""
             ' HEX(0:4,4) is the region SetPassword writes the password into, so it must be
             ' written before it is locked.
-            strRetVal2 = "PROTECT ON HEX(0:4,4) PASSWORD=HCE1234CE"
+            strCMD2 = "PROTECT ON HEX(0:4,4) PASSWORD=HCE1234CE"
 
-            strRetVal = frmMain.RFIDReader.Execute(strRetVal2)
+            strRetVal = frmMain.RFIDReader.Execute(strCMD2)
             If InStr(strRetVal, "LCKOK") <> Nothing Then
                 Return True
             Else
@@ -519,7 +518,6 @@ Public Class frmWriteRFIDTags
             strRetVal = frmMain.RFIDReader.Execute(strCMD)
             If InStr(strRetVal, "LCKOK") <> Nothing Then
             Else
-                Dim strRetVal2 As String = ""
                 ' The fallback for tags whose password is still all zeros; the TID below then
                 ' takes the same password.
                 Dim strCMD2 As String = "PROTECT OFF HEX(1:4,2) PASSWORD=H00000000"
@@ -766,7 +764,7 @@ Public Class frmWriteRFIDTags
         frmMain.lstRFIDTagsRead.Clear()
     End Sub
 
-    Private Sub btnClose_Click1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClose.Click
+    Private Sub btnClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClose.Click
         frmMain.ATIDReader.AT570UHF_Close()
     End Sub
 
