@@ -148,10 +148,8 @@ Partial Public Class Database
             ' The list is cleared only after the query has run. If the query fails, the previous
             ' names stay; if a read fails, the list holds only the names read before the failure.
             lstRouteDataTableIndexes.Clear()
-            Dim strValue As String = ""
             While oRS.Read
-                strValue = oRS(0).ToString
-                lstRouteDataTableIndexes.Add(strValue)
+                lstRouteDataTableIndexes.Add(oRS(0).ToString)
             End While
             oRS.Close()
             oRS.Dispose()

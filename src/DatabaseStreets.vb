@@ -146,7 +146,6 @@ Partial Public Class Database
         Dim dbCommand As SqlCeCommand = New SqlCeCommand()
         Dim resultSet As SqlCeResultSet = Nothing
         Dim searchList As New List(Of String)
-        Dim strPrevVal As String = ""
 
 
         Try
@@ -166,8 +165,7 @@ Partial Public Class Database
             resultSet = dbCommand.ExecuteResultSet(ResultSetOptions.Scrollable)
 
             While resultSet.Read
-                strPrevVal = resultSet(0).ToString
-                searchList.Add(strPrevVal)
+                searchList.Add(resultSet(0).ToString)
             End While
             resultSet.Close()
             resultSet.Dispose()

@@ -58,7 +58,7 @@ Public Class GPS
         End If
 
         'Read the information
-        Dim strLine As String = serialPort.ReadTo(Chr(13) & Chr(10))
+        Dim strLine As String = serialPort.ReadTo(vbCrLf)
         Dim Data() As String = strLine.Split(New Char() {","c})
 
         'Add values for lat and long if they are available

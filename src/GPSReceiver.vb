@@ -135,14 +135,13 @@ Public Class GPSReceiver
 
 
     ''' <summary>
-    ''' Mode is set and power turned on before the port is opened; mode code 1 has the same value as
-    ''' GPS_MODE_INTERNAL.
+    ''' Mode is set to GPS_MODE_INTERNAL and power turned on before the port is opened.
     ''' </summary>
     Public Sub Open()
 
         If frmMain.bIntermecDevice = False And frmMain.bMotorolaDevice = False Then
             bIsClosing = False
-            AT_GPS_Mode(Convert.ToChar(1))
+            AT_GPS_Mode(Convert.ToChar(GPS_MODE_INTERNAL))
             AT_GPS_Power(True)
 
             ' Open the serial port on Com 6.
@@ -165,7 +164,7 @@ Public Class GPSReceiver
     End Sub
 
     Public Sub TestMode()
-        AT_GPS_Mode(Convert.ToChar(1))
+        AT_GPS_Mode(Convert.ToChar(GPS_MODE_INTERNAL))
     End Sub
 
     Public Sub TestOpenSerial()

@@ -39,10 +39,9 @@ Public Class Server
             Dim strXAuthorization As String
             Dim postdata As String
 
-            Dim temp As String = "---------------------------"
             ' Boundary comes from the current tick count in hex, so successive uploads use
             ' different boundaries.
-            Dim boundary As String = temp & DateTime.Now.Ticks.ToString("x")
+            Dim boundary As String = "---------------------------" & DateTime.Now.Ticks.ToString("x")
             ' Each delimiter starts with CRLF, so it also ends the previous part's content.
             Dim boundarybytes As Byte() = System.Text.Encoding.ASCII.GetBytes(vbCrLf & "--" & boundary & vbCrLf)
 
@@ -91,7 +90,7 @@ Public Class Server
             ' Buffer is twice the file length plus one byte, e.g. 2,001 bytes for a 1,000-byte
             ' file, so the loop ends on a zero-byte read, not on a full buffer.
             Dim sendBuffer As Byte() = New Byte(CInt((localfile.Length * 2))) {}
-            Dim bytesToGo As Integer = System.Convert.ToInt32(sendBuffer.Length)
+            Dim bytesToGo As Integer = sendBuffer.Length
             Dim bytessent As Integer = 0
 
             While bytesToGo > 0
@@ -310,7 +309,7 @@ Public Class Server
                 aBytes = New [Byte](2097152) {}
                 ' Upper bound 2097152 gives 2,097,153 bytes; reads fill it at rising offsets until
                 ' the stream ends, a full buffer doubling in size, and only the bytes read are written.
-                Dim nBytesToRead As Integer = CInt(aBytes.Length)
+                Dim nBytesToRead As Integer = aBytes.Length
 
                 '-- Keep looping around while there is still more data to read back from the server;
                 '-- the receive buffer grows when it is full (a remote file larger than 2MB in size)

@@ -30,27 +30,22 @@ Public Class frmConfigureSizesTypes
         Dim dcInventoryLocations As New DataColumn("Inventory Locations")
 
         'get a list of the cart sizes
-        Dim strSizesTemp As String = frmMain.strCartSizes
         ' Trailing commas are trimmed before splitting so the final comma does not produce a blank
         ' row: "Small,Large," gives {"Small","Large"}. An empty list still splits into one empty
         ' string, so the grid shows a single blank row. An entry that contains a comma would show
         ' up as two rows.
-        Dim strSizes() As String = (strSizesTemp.TrimEnd(",")).Split(",")
+        Dim strSizes() As String = (frmMain.strCartSizes.TrimEnd(",")).Split(",")
         'get a list of the cart types
-        Dim strTypesTemp As String = frmMain.strCartTypes
-        Dim strTypes() As String = (strTypesTemp.TrimEnd(",")).Split(",")
+        Dim strTypes() As String = (frmMain.strCartTypes.TrimEnd(",")).Split(",")
 
         'get a list of the unsuccessful reasons
-        Dim strUnsuccessfulTemp As String = frmMain.strUnsuccessfulReasons
-        Dim strUnsuccessful() As String = (strUnsuccessfulTemp.TrimEnd(",")).Split(",")
+        Dim strUnsuccessful() As String = (frmMain.strUnsuccessfulReasons.TrimEnd(",")).Split(",")
 
         'get a list of the inventory statuses
-        Dim strStatusTemp As String = frmMain.strInventoryStatus
-        Dim strStatuses() As String = (strStatusTemp.TrimEnd(",")).Split(",")
+        Dim strStatuses() As String = (frmMain.strInventoryStatus.TrimEnd(",")).Split(",")
 
         'get a list of the inventory locations
-        Dim strLocationsTemp As String = frmMain.strInventoryLocations
-        Dim strLocations() As String = (strLocationsTemp.TrimEnd(",")).Split(",")
+        Dim strLocations() As String = (frmMain.strInventoryLocations.TrimEnd(",")).Split(",")
 
         'add the appropriate datatable column
         If cboSelect.Text = "Cart Sizes" Then

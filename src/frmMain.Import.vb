@@ -79,12 +79,10 @@ Partial Public Class frmMain
     ''' table. CustomerTixID comes from field 9 of each line.
     ''' </summary>
     Private Sub ImportCustomerTicketData()
-        Dim strStreet As String = cboStreet.Text
         Dim strExistingStatus As String = ""
         Dim lstCompletedStreets, lstStreets As List(Of String)
         Dim dr As DataRow
         Dim str() As String
-        Dim strFile As String
         ' Kept outside the Try so every way out of it can close the merge files and restore the
         ' buttons.
         Dim OutputFileStream As StreamWriter = Nothing
@@ -197,11 +195,11 @@ Partial Public Class frmMain
 
                 If i = 0 Then
 
-                    str = inputAllFileStream.ReadLine.Split(Char.Parse(","))
+                    str = inputAllFileStream.ReadLine.Split(","c)
 
                 Else
 
-                    str = inputAllFileStream.ReadLine.Split(Char.Parse(","))
+                    str = inputAllFileStream.ReadLine.Split(","c)
                     If i Mod MAX_IMPORT_LINES = 0 Then
                         If Not clsDatabase.BulkInsertRouteData(dt) Then
 
@@ -427,12 +425,10 @@ ExitImplementation:
     ''' </summary>
     Private Sub ImportData()
 
-        Dim strStreet As String = cboStreet.Text
         Dim strExistingStatus As String = ""
         Dim lstCompletedStreets, lstStreets As List(Of String)
         Dim dr As DataRow
         Dim str() As String
-        Dim strFile As String
         ' Kept outside the Try so every way out of it can close the merge files and restore the
         ' buttons.
         Dim OutputFileStream As StreamWriter = Nothing
@@ -532,11 +528,11 @@ ExitImplementation:
 
                 If i = 0 Then
 
-                    str = inputAllFileStream.ReadLine.Split(Char.Parse(","))
+                    str = inputAllFileStream.ReadLine.Split(","c)
 
                 Else
 
-                    str = inputAllFileStream.ReadLine.Split(Char.Parse(","))
+                    str = inputAllFileStream.ReadLine.Split(","c)
                     If i Mod MAX_IMPORT_LINES = 0 Then
                         If Not clsDatabase.BulkInsertRouteData(dt) Then
 
@@ -814,8 +810,7 @@ ExitImplementation:
 
         Try
 
-            Dim ds As DataTable = clsDatabase.CreateRouteDataDataTable
-            dgRouteData.DataSource = ds
+            dgRouteData.DataSource = clsDatabase.CreateRouteDataDataTable
 
             Dim settings As SettingsInformation = New SettingsInformation
             settings = clsDatabase.QuerySettings()

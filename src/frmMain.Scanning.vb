@@ -203,10 +203,10 @@ Partial Public Class frmMain
     Private Sub ATIDReader_GetMemoryData(ByVal MemoryData As String) Handles ATIDReader.GetMemoryData
         If Not bRFIDWriteMode Then
             'Used to make sure we have at least one full RFID tag, avoids a read exception
-            If MemoryData.ToString.Length < 24 Then
+            If MemoryData.Length < 24 Then
                 Return
             End If
-            Dim rfidTag As String = Microsoft.VisualBasic.Right(MemoryData.ToString, 24)
+            Dim rfidTag As String = Microsoft.VisualBasic.Right(MemoryData, 24)
 
             If frmScanInventory.Visible Then
                 'Use delegate for multi-threading the RFID Inventory UI display update
@@ -625,7 +625,7 @@ Partial Public Class frmMain
                 lstRFIDTagsRead.Clear()
                 Return
             End If
-            strReturnedRFIDTag = lstRFIDTagsRead.Item(0).ToString
+            strReturnedRFIDTag = lstRFIDTagsRead.Item(0)
             StatusBar.Text = strReturnedRFIDTag
             lstRFIDTagsRead.Clear()
         End If
@@ -765,9 +765,7 @@ Partial Public Class frmMain
 
 #Region " Version Number "
     Public Function VersionNumber() As String
-        Dim assem As Assembly = Assembly.GetExecutingAssembly()
-        Dim assemName As AssemblyName = assem.GetName()
-        Dim ver As Version = assemName.Version()
+        Dim ver As Version = Assembly.GetExecutingAssembly().GetName().Version
         Return ver.Major.ToString() + "." + ver.Minor.ToString() + "." + ver.Build.ToString()
     End Function
 #End Region

@@ -148,7 +148,7 @@ Public Class frmSyncFilter
             strStatusToken = IIf(chkBoxOpen.Checked = True, "1", "0") & IIf(chkBoxUnsuccessful.Checked = True, "1", "0") & IIf(chkBoxCompleted.Checked = True, "1", "0")
             ' The token "000" (no status ticked) has no entry, so this throws; the Catch below
             ' logs it, no download happens, and the form is still disposed.
-            Dim strStatus As String = dic(strStatusToken).ToString
+            Dim strStatus As String = dic(strStatusToken)
 
             frmSynchronize.bInternetConnection = frmSynchronize.GetInternetConnectionStatus
 

@@ -43,7 +43,7 @@ Public Class frmSynchronize
         Else
             pnlLogin.Visible = False
             btnLogout.Visible = True
-            getSiteList()
+            GetSiteList()
         End If
         'If loading sync while on inventory screen
         If frmMain.bInventoryExport Then
@@ -472,8 +472,7 @@ Public Class frmSynchronize
             'Lastly we should close/open connection
             frmMain.clsDatabase.CloseConnection()
             frmMain.clsDatabase.OpenConnection()
-            Dim strIndexname As List(Of String) = (frmMain.clsDatabase.QueryAllIndexesRouteData())
-            For Each indexname As String In strIndexname
+            For Each indexname As String In frmMain.clsDatabase.QueryAllIndexesRouteData()
                 frmMain.clsDatabase.DropIndexRouteData(indexname)
             Next
 
@@ -621,7 +620,7 @@ Public Class frmSynchronize
 
             myRequest.Abort()
 
-            If myWebResponse.StatusCode = 200 Then
+            If myWebResponse.StatusCode = Net.HttpStatusCode.OK Then
                 bInternet = True
             End If
         Catch err As Net.WebException
@@ -672,7 +671,7 @@ Public Class frmSynchronize
             pnlLogin.Visible = False
             btnLogout.Visible = True
             strToken = clsServer.GetToken(strFieldSite, strUserName, strPassword)
-            getSiteList()
+            GetSiteList()
 
 
             If strFieldSite <> clsSettings.FieldSite Then

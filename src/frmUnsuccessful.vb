@@ -2,8 +2,7 @@ Public Class frmUnsuccessful
     Public strUnsuccessfulReason As String = "" 'string used for reason 
     Private Sub frmUnsuccessful_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         txtSerialNumber.Text = ""
-        Dim clsSettings As SettingsInformation = frmMain.clsDatabase.QuerySettings()
-        frmMain.strUnsuccessfulReasons = clsSettings.UnsuccessfulReasons ' the unsuccessful reasons are stored as a comma seperated string
+        frmMain.strUnsuccessfulReasons = frmMain.clsDatabase.QuerySettings().UnsuccessfulReasons ' the unsuccessful reasons are stored as a comma seperated string
         ' Trailing commas are trimmed first, so "A,B," gives only A and B; an empty setting still
         ' gives one empty item, so index 0 below always exists.
         Dim strUnsuccessfulReasons() As String = (frmMain.strUnsuccessfulReasons.TrimEnd(","c)).Split(","c) 'we split it at the commas and add them to the string array

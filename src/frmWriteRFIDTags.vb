@@ -148,7 +148,7 @@ Public Class frmWriteRFIDTags
             frmMain.RFIDReader.Attributes.SetAttribute("FIELDSTRENGTH", CStr(Me.selectedPowerLevel))
         ElseIf (frmMain.bMotorolaDevice = False) Then
             'ATID code
-            frmMain.ATIDReader.AT570UHF_SET_PowerControl(0 - selectedPowerLevel)
+            frmMain.ATIDReader.AT570UHF_SET_PowerControl(-selectedPowerLevel)
         End If
     End Sub
 
@@ -203,7 +203,7 @@ Public Class frmWriteRFIDTags
 
             ' MultipleTagCheck passed, so the list holds exactly one EPC. It is used as the
             ' select filter for the write.
-            Dim currentRFID As String = frmMain.lstRFIDTagsRead.Item(0).ToString
+            Dim currentRFID As String = frmMain.lstRFIDTagsRead.Item(0)
 
             'Check for intermec device
             If frmMain.bIntermecDevice Then
@@ -484,7 +484,7 @@ Public Class frmWriteRFIDTags
                     Threading.Thread.Sleep(50)
                 End While
 
-10:                 frmMain.ATIDReader.AT570UHF_Stop()
+                frmMain.ATIDReader.AT570UHF_Stop()
 
                 If frmMain.bRFIDWriteSuccess = True Then
                     Return True
@@ -646,7 +646,7 @@ Public Class frmWriteRFIDTags
         ElseIf frmMain.lstRFIDTagsRead.Count = 0 Then
             txtInquiry.Text = "No tags found"
         Else
-            txtInquiry.Text = frmMain.lstRFIDTagsRead.Item(0).ToString
+            txtInquiry.Text = frmMain.lstRFIDTagsRead.Item(0)
         End If
 
         btnInquiry.Enabled = True

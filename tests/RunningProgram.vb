@@ -158,7 +158,7 @@ Public Class RunningProgram
 
     ''' <summary>The text of the message box on top.</summary>
     Public Function Message() As String
-        WaitUntil(Function() TypeOf Dialog() Is Form AndAlso Dialog().GetType().Name = "MessageBoxForm")
+        WaitUntil(Function() Dialog() IsNot Nothing AndAlso Dialog().GetType().Name = "MessageBoxForm")
         Dim box As Form = Dialog()
         Return CStr(box.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(box))
     End Function
