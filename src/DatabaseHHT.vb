@@ -166,10 +166,10 @@ Partial Public Class Database
     End Function
 
     ''' <summary>
-    ''' Returns the streets that have some row not matching completed but no OPEN rows. On an error
+    ''' Returns the streets that have some row not matching deliverystatus but no OPEN rows. On an error
     ''' the list holds whichever streets were added before it, and it is never Nothing.
     ''' </summary>
-    Public Function QueryCompletedStreetsRouteData(ByVal completed As String) As List(Of String)
+    Public Function QueryCompletedStreetsRouteData(ByVal deliverystatus As String) As List(Of String)
         Dim _Command As SqlCeCommand = New SqlCeCommand
         Dim rsStreets As SqlCeResultSet = Nothing
         Dim newdr As SqlCeResultSet = Nothing
@@ -186,7 +186,7 @@ Partial Public Class Database
             Dim Param1 As New SqlCeParameter
             Param1.ParameterName = "@DeliveryStatus"
             Param1.DbType = DbType.String
-            Param1.Value = completed
+            Param1.Value = deliverystatus
             _Command.Parameters.Add(Param1)
             rsStreets = _Command.ExecuteResultSet(ResultSetOptions.None)
             ' All names are collected before any per-street count runs, so the second query only
